@@ -1,0 +1,400 @@
+Partial Public Class frmVaccine
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents ShapeContainer1 As PowerPacks.ShapeContainer
+    Private WithEvents RectangleShape6 As PowerPacks.RectangleShape
+    Private WithEvents RectangleShape5 As PowerPacks.RectangleShape
+    Private WithEvents RectangleShape4 As PowerPacks.RectangleShape
+    Private WithEvents RectangleShape3 As PowerPacks.RectangleShape
+    Private WithEvents RectangleShape2 As PowerPacks.RectangleShape
+    Private WithEvents RectangleShape1 As PowerPacks.RectangleShape
+
+#Region "Load default values"
+
+    ''' <summary>
+    ''' Order matters: suppliers must be in cbInCompany before ReadContact can filter contacts by
+    ''' the chosen company, and CheckAlarmVacType runs last so any error boxes it shows come after
+    ''' the grids are filled.
+    ''' </summary>
+    Private Sub frmMain_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+        tbcLeft.SelectedTab = tp1Left
+        tbcRight.SelectedTab = tp1Right
+        dtpUse.Value = Date.Today
+        useButtonState(False, False, False, False)
+        ReadSupplier(GetConnectionString)
+        ViewTable()
+        dgvOutDesign()
+        dgvInDesign()
+        dgvStockDesign()
+        dtpUse.CalendarTrailingForeColor = Color.White
+        CheckAlarmVacType()
+    End Sub
+
+    '예방접종 알람 테이블에 백신 종류가 모두 들어있는지 확인 - 프로그램 실행할 때마다 진행
+    Private Sub CheckAlarmVacType()
+
+        '재고가 있는 백신 종류 배열
+        Dim dbExecution As New CDB(GetConnectionString)
+        Dim dt As DataTable
+        Dim query As String
+        ' Only types with stock above zero get an alarm row added; alarm rows for types now at
+        ' zero are left in place, since nothing here deletes from tblVacAlarm.
+        query = "select vacType from tblVaccine where vacStock > 0"
+        dt = dbExecution.GetDataTable(query)
+
+        '알람테이블에 저장되어 있는 백신 종류 배열
+        Dim dbExecution2 As New CDB(GetConnectionString)
+        Dim dt2 As DataTable
+        Dim query2 As String
+        query2 = "select vacType from tblVacAlarm"
+        dt2 = dbExecution2.GetDataTable(query2)
+
+        '알람 테이블에 기존에 저장되어 있는 백신 종류
+        Dim check As Boolean = False
+
+        ' For each stocked type, scan the existing alarm types and insert a row only when no match
+        ' was found.
+        For i As Integer = 0 To dt.Rows.Count - 1
+            For j As Integer = 0 To dt2.Rows.Count - 1
+                If dt2.Rows(j).Item(0) = dt.Rows(i).Item(0) Then
+                    check = True
+                    Exit For
+                End If
+            Next
+
+            If check = False Then
+                Using connection As New SqlClient.SqlConnection(GetConnectionString)
+                    connection.Open()
+                    Dim command As SqlClient.SqlCommand = connection.CreateCommand
+                    Dim transaction As SqlClient.SqlTransaction
+                    transaction = connection.BeginTransaction(transactionName:="InsertionVacType")
+                    command.Connection = connection
+                    command.Transaction = transaction
+
+                    ' The type value is taken as read from tblVaccine, so it matches that table's
+                    ' stored form when compared on later runs.
+                    command.Parameters.Add("@vacType", SqlDbType.NChar).Value = dt.Rows(i).Item(0)
+                    command.Parameters.Add("@vacStockAlarm", SqlDbType.Int).Value = 0
+                    command.Parameters.Add("@vacEffectiveAlarm", SqlDbType.Int).Value = 0
+                    ' Each missing type is committed in its own transaction; if one insert fails,
+                    ' its error is shown, it is rolled back, and the loop continues with the next
+                    ' type.
+                    Try
+                        command.CommandText = "insert into tblVacAlarm(vacType, vacStockAlarm, vacEffectiveAlarm) values (@vacType, @vacStockAlarm, @vacEffectiveAlarm)"
+                        command.ExecuteNonQuery()
+                        transaction.Commit()
+                    Catch ex As Exception
+                        MsgBox(ex.Message, MsgBoxStyle.Critical, "오류")
+                        Try
+                            transaction.Rollback()
+                        Catch ex2 As Exception
+                            MsgBox(ex2.Message, MsgBoxStyle.Critical, "오류")
+                        End Try
+                    End Try
+                End Using
+            End If
+            ' Reset for the next type; without this, one match would make every later type look
+            ' already present and none would be inserted.
+            check = False
+        Next
+    End Sub
+
+    Private Sub dgvOutDesign()
+        dgvOut.BorderStyle = BorderStyle.None
+        dgvOut.AlternatingRowsDefaultCellStyle.BackColor = Color.FromArgb(238, 239, 249)
+        dgvOut.CellBorderStyle = DataGridViewCellBorderStyle.SingleHorizontal
+        dgvOut.DefaultCellStyle.SelectionBackColor = Color.DarkTurquoise
+        dgvOut.DefaultCellStyle.SelectionForeColor = Color.WhiteSmoke
+        dgvOut.BackgroundColor = Color.White
+        dgvOut.EnableHeadersVisualStyles = False
+        dgvOut.ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.None
+        dgvOut.ColumnHeadersDefaultCellStyle.BackColor = Color.FromArgb(20, 25, 72)
+        dgvOut.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
+    End Sub
+
+    Private Sub dgvInDesign()
+        dgvIn.BorderStyle = BorderStyle.None
+        dgvIn.AlternatingRowsDefaultCellStyle.BackColor = Color.FromArgb(238, 239, 249)
+        dgvIn.CellBorderStyle = DataGridViewCellBorderStyle.SingleHorizontal
+        dgvIn.DefaultCellStyle.SelectionBackColor = Color.DarkTurquoise
+        dgvIn.DefaultCellStyle.SelectionForeColor = Color.WhiteSmoke
+        dgvIn.BackgroundColor = Color.White
+        dgvIn.EnableHeadersVisualStyles = False
+        dgvIn.ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.None
+        dgvIn.ColumnHeadersDefaultCellStyle.BackColor = Color.FromArgb(20, 25, 72)
+        dgvIn.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
+    End Sub
+
+    Private Sub dgvStockDesign()
+        dgvStock.BorderStyle = BorderStyle.None
+        dgvStock.AlternatingRowsDefaultCellStyle.BackColor = Color.FromArgb(238, 239, 249)
+        dgvStock.CellBorderStyle = DataGridViewCellBorderStyle.SingleHorizontal
+        dgvStock.DefaultCellStyle.SelectionBackColor = Color.DarkTurquoise
+        dgvStock.DefaultCellStyle.SelectionForeColor = Color.WhiteSmoke
+        dgvStock.BackgroundColor = Color.White
+        dgvStock.EnableHeadersVisualStyles = False
+        dgvStock.ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.None
+        dgvStock.ColumnHeadersDefaultCellStyle.BackColor = Color.FromArgb(20, 25, 72)
+        dgvStock.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
+    End Sub
+
+#End Region
+
+#Region "Use TextBox - Out"
+
+    Private Sub useButtonState(a As Boolean, b As Boolean, c As Boolean, d As Boolean)
+        lblHidden.Visible = a
+        btnUpdate.Enabled = b
+        btnDel.Enabled = c
+        btnCancelSelect.Enabled = d
+    End Sub
+
+    Private Sub btnInsert_Click(sender As Object, e As EventArgs)
+        ' Only the front resident-number box is required here; txtOutPersonNum2 may be empty.
+        If Not (txtOutPersonNum.Text = "") And
+            Not (txtOutName.Text = "") And
+            Not (cbOutVacType.Text = "") And
+            Not (cbOutVacName.Text = "") And
+            Not (cbOutLot.Text = "") Then
+            Dim queryString = "INSERT INTO v_VacUse(useDate, useChtNum, userName, userPersonalNum, vacType, vacName, vacLot, useInputTime, useType) VALUES (@useDate, @useChtNum, @userName, @userPersonalNum, @vacType, @vacName, @vacLot, @useInputTime, @useType)"
+            CreateCommand(queryString, GetConnectionString)
+            ' The grids reload whether or not the insert worked, because CreateCommand reports its
+            ' own errors and does not rethrow.
+            ViewTable()
+            ViewTable3()
+            ' With CheckBox1 ticked, the date, name and resident number stay filled so another
+            ' vaccine can be entered for the same person; only the vaccine fields are cleared.
+            If CheckBox1.Checked = False Then
+                OutClear()
+            Else
+                OutClear2()
+            End If
+
+        End If
+    End Sub
+
+    '사용대장 - 입력 콤보박스에 display
+    Public Sub ReadSupplier(connectionString As String)
+        Dim queryString As String =
+            "SELECT supplierCompany FROM tblSupplier;"
+        Using connection As New SqlClient.SqlConnection(connectionString)
+            Dim command As New SqlClient.SqlCommand(queryString, connection)
+            Dim reader As SqlClient.SqlDataReader
+            connection.Open()
+            reader = command.ExecuteReader
+            Try
+                cbInCompany.Items.Clear()
+                While reader.Read
+                    cbInCompany.Items.Add(reader(0))
+                End While
+            Finally
+                reader.Close()
+            End Try
+        End Using
+    End Sub
+
+    '입력 콤보박스에 display - 선택된 공급업체에 해당하는 담당자들로만 한정
+    Public Sub ReadContact(connectionString As String)
+        Dim queryString As String =
+            "SELECT supplierContact FROM tblSupplier where supplierCompany = @supplierCompany"
+        Using connection As New SqlClient.SqlConnection(connectionString)
+            Dim command As New SqlClient.SqlCommand(queryString, connection)
+            ' Trimmed because the company name is matched exactly against supplierCompany.
+            command.Parameters.AddWithValue("@supplierCompany", Trim(cbInCompany.Text))
+            Dim reader As SqlClient.SqlDataReader
+            connection.Open()
+            reader = command.ExecuteReader
+            Try
+                cbInContact.Items.Clear()
+                While reader.Read
+                    cbInContact.Items.Add(reader(0))
+                End While
+            Finally
+                reader.Close()
+            End Try
+        End Using
+    End Sub
+
+    '사용대장 - 입력 버튼 연동 - 트랜잭션 활용
+    Public Sub CreateCommand(queryString As String, connectionString As String)
+        Using connection As New SqlClient.SqlConnection(connectionString)
+            connection.Open()
+            Dim command As SqlClient.SqlCommand = connection.CreateCommand
+            Dim transaction As SqlClient.SqlTransaction
+            transaction = connection.BeginTransaction(transactionName:="UseTransaction")
+
+            command.Connection = connection
+            command.Transaction = transaction
+
+            ' SqlDbType.Date keeps only the calendar day of dtpUse.Value.
+            command.Parameters.Add("@useDate", SqlDbType.Date).Value = dtpUse.Value
+            ' Both halves are joined with no separator, e.g. "900101" and "1234567" give
+            ' "9001011234567", to look up the chart number.
+            command.Parameters.Add("@useChtNum", SqlDbType.Char).Value = FindChtNum(Trim(txtOutPersonNum.Text) & Trim(txtOutPersonNum2.Text))
+            command.Parameters.Add("@userName", SqlDbType.NChar).Value = Trim(txtOutName.Text)
+            ' Only the front part, the label text and the first character of the back part are
+            ' stored; the remaining digits of the back part are not kept in v_VacUse.
+            command.Parameters.Add("@userPersonalNum", SqlDbType.NChar).Value = Trim(txtOutPersonNum.Text) & lblOutPersonNum.Text & Microsoft.VisualBasic.Left(Trim(txtOutPersonNum2.Text), 1)
+            command.Parameters.Add("@vacType", SqlDbType.NChar).Value = cbOutVacType.Text
+            command.Parameters.Add("@vacName", SqlDbType.NChar).Value = cbOutVacName.Text
+            command.Parameters.Add("@vacLot", SqlDbType.NChar).Value = cbOutLot.Text
+            ' The entry moment is recorded separately from the use date chosen in dtpUse.
+            command.Parameters.Add("@useInputTime", SqlDbType.DateTime).Value = Date.Now
+            command.Parameters.Add("@useType", SqlDbType.Bit).Value = False
+
+            Try
+                command.CommandText = queryString
+                command.ExecuteNonQuery()
+                transaction.Commit()
+                MsgBox("입력되었습니다.")
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "오류")
+                Try
+                    transaction.Rollback()
+                Catch ex2 As Exception
+                    MsgBox(ex2.Message, MsgBoxStyle.Critical, "오류")
+                End Try
+            End Try
+        End Using
+    End Sub
+
+    Private Function FindChtNum(userPersonalNum As String) As String
+        ' The chart lookup uses GetConnectionString2, not the connection used for the vaccine
+        ' tables.
+        Dim dbExecution As New CDB(GetConnectionString2)
+        Dim dr As SqlClient.SqlDataReader
+        ' Single quotes are doubled so a quote in the input stays inside the string literal.
+        Dim query = "select PbsChtNum from PbsInf where PbsResNum = '" & Replace(userPersonalNum, "'", "''") & "'"
+        dr = dbExecution.ExecuteReader(query)
+        Dim chtnum As String = Nothing
+        Try
+            ' If no row matches, Nothing is returned; if several match, the last one read wins.
+            While dr.Read
+                chtnum = CStr(dr(0))
+            End While
+        Finally
+            dr.Close()
+        End Try
+        Return chtnum
+    End Function
+
+
+    Private Sub OutClear()
+        lblHidden.Text = ""
+        dtpUse.Value = Date.Today
+        txtOutName.Text = ""
+        txtOutPersonNum.Text = ""
+        txtOutPersonNum2.Text = ""
+        cbOutVacType.Text = ""
+        cbOutVacName.Text = ""
+        cbOutLot.Text = ""
+    End Sub
+
+    Private Sub OutClear2()
+        lblHidden.Text = ""
+        cbOutVacType.Text = ""
+        cbOutVacName.Text = ""
+        cbOutLot.Text = ""
+    End Sub
+
+#End Region
+
+#Region "Supply TextBox"
+
+    Private Sub btnInIns_Click(sender As Object, e As EventArgs)
+        Dim queryString = "INSERT INTO v_supplyItem(supplyDate, supplierCompany, supplierContact, supplyType, supplyName, vacLot, supplyEffective, supplyPrice, supplyWarehousing, supplyEtc) VALUES (@supplyDate, @supplierCompany, @supplierContact, @supplyType, @supplyName, @vacLot, @supplyEffective, @supplyPrice, @supplyWarehousing, @supplyEtc)"
+        ' This runs with no check for empty fields; CreateCommand2 reports any failure itself.
+        CreateCommand2(queryString, GetConnectionString)
+        ' These button states are set whether or not the insert succeeded.
+        inButtonState(False, False, True)
+        ViewTable2()
+        ViewTable3()
+    End Sub
+
+    Private Sub inButtonState(a As Boolean, b As Boolean, c As Boolean)
+        btnInDel.Enabled = a
+        btnInIns.Enabled = b
+        btnInCancel.Enabled = c
+
+    End Sub
+
+    Public Sub CreateCommand2(queryString As String, connectionString As String)
+        Using connection As New SqlClient.SqlConnection(connectionString)
+            connection.Open()
+            Dim command As SqlClient.SqlCommand = connection.CreateCommand
+            Dim transaction As SqlClient.SqlTransaction
+            transaction = connection.BeginTransaction(transactionName:="SupplyTransaction")
+
+            command.Connection = connection
+            command.Transaction = transaction
+
+            command.Parameters.Add("@supplyDate", SqlDbType.Date).Value = dtpIn.Value
+            command.Parameters.Add("@supplierCompany", SqlDbType.NChar).Value = cbInCompany.Text
+            command.Parameters.Add("@supplierContact", SqlDbType.NChar).Value = cbInContact.Text
+            command.Parameters.Add("@supplyType", SqlDbType.NChar).Value = cbInVacType.Text
+            command.Parameters.Add("@supplyName", SqlDbType.NChar).Value = cbInVacName.Text
+            command.Parameters.Add("@vacLot", SqlDbType.NChar).Value = txtInLot.Text
+            command.Parameters.Add("@supplyEffective", SqlDbType.Date).Value = dtpEffective.Value
+            ' CDec runs before the Try, so an empty or non-numeric price throws out of this method
+            ' instead of showing the error box; leaving the Using block disposes the connection
+            ' and the uncommitted transaction ends with it.
+            command.Parameters.Add("@supplyPrice", SqlDbType.Decimal).Value = CDec(txtInPrice.Text)
+            ' The text is converted to Int only when the command executes, inside the Try, so a
+            ' bad count reaches the error box and the rollback.
+            command.Parameters.Add("@supplyWarehousing", SqlDbType.Int).Value = txtInCount.Text
+            command.Parameters.Add("@supplyEtc", SqlDbType.NChar).Value = txtEtc.Text
+            command.Parameters.Add("@useType", SqlDbType.Bit).Value = False
+            Try
+                command.CommandText = queryString
+                command.ExecuteNonQuery()
+                transaction.Commit()
+                MsgBox("입력되었습니다.")
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "오류")
+                Try
+                    transaction.Rollback()
+                Catch ex2 As Exception
+                    MsgBox(ex2.Message, MsgBoxStyle.Critical, "오류")
+                End Try
+            End Try
+        End Using
+    End Sub
+
+    Private Sub cbInCompany_SelectedIndexChanged(sender As Object, e As EventArgs)
+        ReadContact(GetConnectionString)
+    End Sub
+
+    Public Sub ReadInVacName(connectionString As String)
+        Dim queryString As String =
+            "SELECT vacName FROM tblVaccine where vacType = @vacType group by vacName"
+        Using connection As New SqlClient.SqlConnection(connectionString)
+            Dim command As New SqlClient.SqlCommand(queryString, connection)
+            command.Parameters.AddWithValue("@vacType", Trim(cbInVacType.Text))
+            Dim reader As SqlClient.SqlDataReader
+            connection.Open()
+            reader = command.ExecuteReader
+            Try
+                cbInVacName.Items.Clear()
+                While reader.Read
+                    cbInVacName.Items.Add(reader(0))
+                End While
+            Finally
+                reader.Close()
+            End Try
+        End Using
+    End Sub
+
+    Private Sub cbOutVacType_SelectedIndexChanged(sender As Object, e As EventArgs)
+        ReadOutVacName(GetConnectionString)
+        ' Opening the next list leads entry in the order type, then name, then lot.
+        cbOutVacName.DroppedDown = True
+    End Sub
+
+    Private Sub cbOutVacName_SelectedIndexChanged(sender As Object, e As EventArgs)
+        ReadOutVacLot(GetConnectionString)
+        cbOutLot.DroppedDown = True
+    End Sub
+
+#End Region
+
+End Class
