@@ -25,11 +25,11 @@ Module ModulePublic
     Public g_VacUse As _SVacUse
 
     Public Function GetConnectionString() As String
-        Return "Server=db.sample-host.example;Database=ClinicDB;user=clinic_user;password=YOUR_PASSWORD"
+        Return My.Settings.ConnectionString
     End Function
 
     Public Function GetConnectionString2() As String
-        Return "Server=192.168.0.41;Database=DRBITPACK;user=clinic_user;password=YOUR_PASSWORD"
+        Return My.Settings.ConnectionString2
     End Function
 
 End Module

@@ -12,6 +12,11 @@ Public Class frmDocument
     Dim NewPoint As New Point
     Dim X As Integer
     Dim Y As Integer
+    ''' <summary>The key of the next page thumbnail; ImageNum2 numbers the thumbnails that OpenImage rebuilds.</summary>
+    Dim ImageNum As Integer
+    Dim ImageNum2 As Integer
+    ''' <summary>How often picOpen has run; DragNDrop attaches its handlers on the first.</summary>
+    Dim pressOpenCount As Integer
 
     ''' <summary>
     ''' The list is filled before dgvDocumentDesign because the design step needs the five

@@ -397,4 +397,67 @@ Partial Public Class frmVaccine
 
 #End Region
 
+#Region "Grids and lists"
+
+    '접종대장 - 최근 20건
+    Private Sub ViewTable()
+        Dim qstr = "select * from v_VacUse order by useNum DESC"
+        dp = New SqlClient.SqlDataAdapter(qstr, GetConnectionString)
+        ds = New DataSet
+        dp.Fill(ds, iPage, 20, "VacUse")
+        dgvOut.DataSource = ds.Tables(0)
+        SetHeaders(dgvOut, {"", "접종일", "차트번호", "이  름", "주민번호", "백신종류", "백신명", "로트번호", "입력시간", "상태"})
+    End Sub
+
+    '입고대장
+    Private Sub ViewTable2()
+        Dim mdb As New CDB(GetConnectionString)
+        dgvIn.DataSource = mdb.GetDataTable("select * from v_SupplyItem order by supplyDate DESC, number DESC")
+        SetHeaders(dgvIn, {"", "  날  짜", "거래처", "담당자", "물품종류", "품   명", "로트번호", "단   가", "수량", "유효기간", "비고"})
+    End Sub
+
+    '재고 백신
+    Private Sub ViewTable3()
+        Dim mdb As New CDB(GetConnectionString)
+        dgvStock.DataSource = mdb.GetDataTable("select vacType, vacName, vacLot, vacStock, vacEffective from tblVaccine where vacStock > 0 order by vacType, vacName")
+        SetHeaders(dgvStock, {"백신종류", "백신명", "로트번호", "재고", "유효기간"})
+    End Sub
+
+    ''' <summary>
+    ''' Names the columns in order; an empty name hides the column.
+    ''' </summary>
+    Private Sub SetHeaders(dgv As DataGridView, headers As String())
+        For c As Integer = 0 To headers.Length - 1
+            dgv.Columns(c).Visible = headers(c) <> ""
+            dgv.Columns(c).HeaderText = headers(c)
+            dgv.Columns(c).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+        Next
+    End Sub
+
+    '선택한 종류 중 재고가 있는 백신명
+    Public Sub ReadOutVacName(connectionString As String)
+        FillCombo(cbOutVacName, "SELECT vacName FROM tblVaccine where vacType = @key and vacStock > 0 group by vacName", cbOutVacType.Text, connectionString)
+    End Sub
+
+    '선택한 백신명 중 재고가 있는 로트
+    Public Sub ReadOutVacLot(connectionString As String)
+        FillCombo(cbOutLot, "SELECT vacLot FROM tblVaccine where vacName = @key and vacStock > 0 group by vacLot", cbOutVacName.Text, connectionString)
+    End Sub
+
+    Private Sub FillCombo(cb As ComboBox, queryString As String, key As String, connectionString As String)
+        Using connection As New SqlClient.SqlConnection(connectionString)
+            Dim command As New SqlClient.SqlCommand(queryString, connection)
+            command.Parameters.AddWithValue("@key", Trim(key))
+            connection.Open()
+            Using reader As SqlClient.SqlDataReader = command.ExecuteReader
+                cb.Items.Clear()
+                While reader.Read
+                    cb.Items.Add(reader(0))
+                End While
+            End Using
+        End Using
+    End Sub
+
+#End Region
+
 End Class

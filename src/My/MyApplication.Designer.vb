@@ -17,7 +17,7 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.ZalreTec.frmMain
+            Me.MainForm = Global.ZalreTec.frmVaccine
         End Sub
     End Class
 End Namespace
