@@ -412,7 +412,7 @@ Partial Public Class frmVaccine
     '입고대장
     Private Sub ViewTable2()
         Dim mdb As New CDB(GetConnectionString)
-        dgvIn.DataSource = mdb.GetDataTable("select * from v_SupplyItem order by supplyDate DESC, number DESC")
+        dgvIn.DataSource = mdb.GetDataTable("select * from v_SupplyItem order by supplyDate DESC, supplyNum DESC")
         SetHeaders(dgvIn, {"", "  날  짜", "거래처", "담당자", "물품종류", "품   명", "로트번호", "단   가", "수량", "유효기간", "비고"})
     End Sub
 
