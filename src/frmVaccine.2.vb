@@ -23,6 +23,8 @@ Partial Public Class frmVaccine
         useButtonState(False, False, False, False)
         ReadSupplier(GetConnectionString)
         ViewTable()
+        ViewTable2()
+        ViewTable3()
         dgvOutDesign()
         dgvInDesign()
         dgvStockDesign()
@@ -149,7 +151,7 @@ Partial Public Class frmVaccine
         btnCancelSelect.Enabled = d
     End Sub
 
-    Private Sub btnInsert_Click(sender As Object, e As EventArgs)
+    Private Sub btnInsert_Click(sender As Object, e As EventArgs) Handles btnInsert.Click
         ' Only the front resident-number box is required here; txtOutPersonNum2 may be empty.
         If Not (txtOutPersonNum.Text = "") And
             Not (txtOutName.Text = "") And
@@ -301,7 +303,7 @@ Partial Public Class frmVaccine
 
 #Region "Supply TextBox"
 
-    Private Sub btnInIns_Click(sender As Object, e As EventArgs)
+    Private Sub btnInIns_Click(sender As Object, e As EventArgs) Handles btnInIns.Click
         Dim queryString = "INSERT INTO v_supplyItem(supplyDate, supplierCompany, supplierContact, supplyType, supplyName, vacLot, supplyEffective, supplyPrice, supplyWarehousing, supplyEtc) VALUES (@supplyDate, @supplierCompany, @supplierContact, @supplyType, @supplyName, @vacLot, @supplyEffective, @supplyPrice, @supplyWarehousing, @supplyEtc)"
         ' This runs with no check for empty fields; CreateCommand2 reports any failure itself.
         CreateCommand2(queryString, GetConnectionString)
@@ -360,7 +362,7 @@ Partial Public Class frmVaccine
         End Using
     End Sub
 
-    Private Sub cbInCompany_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cbInCompany_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbInCompany.SelectedIndexChanged
         ReadContact(GetConnectionString)
     End Sub
 
@@ -384,15 +386,124 @@ Partial Public Class frmVaccine
         End Using
     End Sub
 
-    Private Sub cbOutVacType_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cbOutVacType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbOutVacType.SelectedIndexChanged
         ReadOutVacName(GetConnectionString)
         ' Opening the next list leads entry in the order type, then name, then lot.
         cbOutVacName.DroppedDown = True
     End Sub
 
-    Private Sub cbOutVacName_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cbOutVacName_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbOutVacName.SelectedIndexChanged
         ReadOutVacLot(GetConnectionString)
         cbOutLot.DroppedDown = True
+    End Sub
+
+    Private Sub cbInVacType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbInVacType.SelectedIndexChanged
+        ReadInVacName(GetConnectionString)
+    End Sub
+
+    Private Sub InClear()
+        lblHidden2.Text = ""
+        dtpIn.Value = Date.Today
+        dtpEffective.Value = Date.Today
+        cbInCompany.Text = ""
+        cbInContact.Text = ""
+        cbInVacType.Text = ""
+        cbInVacName.Text = ""
+        txtInLot.Text = ""
+        txtInPrice.Text = ""
+        txtInCount.Text = ""
+        txtEtc.Text = ""
+    End Sub
+
+#End Region
+
+#Region "Buttons and prints"
+
+    '백신 재고 - 유효기간이 My.Settings.effective 개월 안에 끝나는 재고
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Dim f As New frmVacStock
+        f.ShowDialog()
+    End Sub
+
+    '로트번호 목록
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Dim f As New frmVacList
+        f.ShowDialog()
+    End Sub
+
+    '설정 - 프린터와 용지를 고른 뒤 재고 목록 미리보기
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then
+            PrintPreviewDialog1.ShowDialog()
+            ' Closing the preview resets paging so the next print starts again at the first row.
+            cnt = 0
+            PageNo = 1
+        End If
+    End Sub
+
+    '코로나 재고 인쇄
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        PrintDialog2.Document = PrintDocument2
+        If PrintDialog2.ShowDialog() = DialogResult.OK Then
+            PrintDocument2.Print()
+        End If
+    End Sub
+
+    Private Sub btnRefresh_Click(sender As Object, e As EventArgs) Handles btnRefresh.Click
+        ReadSupplier(GetConnectionString)
+        ViewTable()
+        ViewTable2()
+        ViewTable3()
+        OutClear()
+        InClear()
+        useButtonState(False, False, False, False)
+        inButtonState(False, True, False)
+    End Sub
+
+    Private Sub PrintDocument1_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        PrintStock(e, False)
+    End Sub
+
+    Private Sub PrintDocument2_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
+        PrintStock(e, True)
+    End Sub
+
+    ''' <summary>
+    ''' Prints dgvStock's rows, or only those whose type or name holds 코로나: the date on top, a
+    ''' header row, then 40 rows a page; the next page resumes at row cnt.
+    ''' </summary>
+    Private Sub PrintStock(e As Printing.PrintPageEventArgs, covidOnly As Boolean)
+        Dim widths() As Integer = {150, 210, 100, 50, 90}
+        Dim rowHeight As Integer = 18
+        Dim y As Integer = 140
+        Dim drawFormat As New StringFormat With {.Alignment = StringAlignment.Near, .LineAlignment = StringAlignment.Center}
+        Dim drawRow = Sub(cellText As Func(Of Integer, String), font As Font)
+                          Dim x As Integer = 40
+                          For c As Integer = 0 To widths.Length - 1
+                              e.Graphics.DrawRectangle(Pens.Navy, x, y, widths(c), rowHeight)
+                              e.Graphics.DrawString("  " & cellText(c), font, Brushes.Black, New RectangleF(x, y, widths(c), rowHeight), drawFormat)
+                              x += widths(c)
+                          Next
+                          y += rowHeight
+                      End Sub
+
+        e.Graphics.DrawString(Date.Today(), New Font("Arial", 20, FontStyle.Bold), Brushes.Black, 334, 40)
+        drawRow(Function(c) dgvStock.Columns(c).HeaderText, New Font("Arial", 7, FontStyle.Bold))
+
+        Dim rCnt As Integer = 0
+        For r As Integer = cnt To dgvStock.RowCount - 1
+            Dim row As DataGridViewRow = dgvStock.Rows(r)
+            If covidOnly AndAlso Not (CStr(row.Cells(0).FormattedValue).Contains("코로나") OrElse CStr(row.Cells(1).FormattedValue).Contains("코로나")) Then Continue For
+            drawRow(Function(c) row.Cells(c).FormattedValue.ToString, New Font("Arial", 7))
+            rCnt += 1
+            If rCnt Mod 40 = 0 AndAlso r < dgvStock.RowCount - 1 Then
+                e.HasMorePages = True
+                PageNo += 1
+                cnt = r + 1
+                Exit For
+            End If
+        Next
+        If Not e.HasMorePages Then cnt = 0
     End Sub
 
 #End Region

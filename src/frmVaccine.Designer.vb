@@ -530,6 +530,7 @@ Partial Class frmVaccine
         Me.tp2Left.Controls.Add(Me.lblInContact)
         Me.tp2Left.Location = New System.Drawing.Point(4, 28)
         Me.tp2Left.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
+        Me.tp2Left.AutoScroll = True
         Me.tp2Left.Name = "tp2Left"
         Me.tp2Left.Padding = New System.Windows.Forms.Padding(4, 5, 4, 5)
         Me.tp2Left.Size = New System.Drawing.Size(442, 573)

@@ -389,7 +389,15 @@ Public Class TdsSession
         While rdr.Read()
             Dim row(n - 1) As Object
             For i As Integer = 0 To n - 1
-                row(i) = If(rdr.IsDBNull(i), Nothing, If(kinds(i) = ColumnKind.Text, rdr.GetValue(i).ToString(), rdr.GetValue(i)))
+                If rdr.IsDBNull(i) Then
+                    row(i) = Nothing
+                ElseIf kinds(i) = ColumnKind.Text Then
+                    row(i) = rdr.GetValue(i).ToString()
+                ElseIf kinds(i) = ColumnKind.DateOnly Then
+                    row(i) = rdr.GetDateTime(i)
+                Else
+                    row(i) = rdr.GetValue(i)
+                End If
                 If row(i) Is Nothing Then Continue For
                 If kinds(i) = ColumnKind.Dec Then sizes(i) = Math.Max(sizes(i), (Decimal.GetBits(CDec(row(i)))(3) >> 16) And &HFF)
                 If kinds(i) = ColumnKind.Text AndAlso CStr(row(i)).Length > 4000 Then sizes(i) = -1

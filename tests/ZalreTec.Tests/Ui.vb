@@ -1,0 +1,80 @@
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs test code on one UI thread, as the program runs, and answers the program's modal dialogs:
+''' a message box is recorded in Messages and answered with Answer (its first button when empty);
+''' any other dialog goes to Responder, or is recorded in Dialogs and closed with OK.
+''' </summary>
+Public Module Ui
+    Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Dialogs As New List(Of Form)
+    Public Answer As String = ""
+    Public Responder As Action(Of Form)
+
+    Private invoker As Control
+    Private ReadOnly seen As New HashSet(Of Form)
+
+    Public Sub Run(action As Action)
+        If invoker Is Nothing Then Start()
+        Messages.Clear() : Dialogs.Clear() : seen.Clear()
+        Answer = "" : Responder = Nothing
+        Dim err As Exception = Nothing
+        invoker.Invoke(New MethodInvoker(Sub()
+                                             Try
+                                                 action()
+                                             Catch ex As Exception
+                                                 err = ex
+                                             End Try
+                                         End Sub))
+        If err IsNot Nothing Then ExceptionDispatchInfo.Capture(err).Throw()
+    End Sub
+
+    ''' <summary>Lets the UI thread handle what is pending, e.g. a dialog opened by the last step.</summary>
+    Public Sub Pump(Optional milliseconds As Integer = 300)
+        Dim until As Date = Date.Now.AddMilliseconds(milliseconds)
+        While Date.Now < until
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+    End Sub
+
+    Private Sub Start()
+        Dim ready As New ManualResetEvent(False)
+        Dim t As New Thread(Sub()
+                                invoker = New Control
+                                invoker.CreateControl()
+                                Dim h = invoker.Handle
+                                Dim timer As New Windows.Forms.Timer With {.Interval = 100}
+                                AddHandler timer.Tick, AddressOf Answer_Tick
+                                timer.Start()
+                                ready.Set()
+                                Application.Run()
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        ready.WaitOne()
+    End Sub
+
+    Private Sub Answer_Tick(sender As Object, e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If Not f.Modal OrElse Not f.Visible OrElse seen.Contains(f) Then Continue For
+            seen.Add(f)
+            If f.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                Dim buttons = f.Controls.OfType(Of Button).ToList()
+                Dim choice = buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = Answer)
+                If choice Is Nothing Then choice = buttons.First()
+                choice.PerformClick()
+            ElseIf Responder IsNot Nothing Then
+                Responder(f)
+            Else
+                Dialogs.Add(f)
+                f.DialogResult = DialogResult.OK
+            End If
+        Next
+    End Sub
+End Module

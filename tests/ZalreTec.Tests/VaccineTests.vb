@@ -1,0 +1,184 @@
+Imports System.Drawing.Printing
+
+Public Class VaccineTests
+    Private ReadOnly NextYear As Date = Date.Today.AddYears(1)
+
+    <Fact>
+    Public Sub LoadFillsTheGridsAndAddsAlarmRowsOfTheTypesInStock()
+        Db.Reset()
+        Db.AddSupply("Td", "티디퓨어", "TD1", 3, NextYear)
+        Db.AddSupply("MMR", "프리오릭스", "MMR1", 2, NextYear)
+        Db.Table("insert into tblVacAlarm(vacType, vacStockAlarm, vacEffectiveAlarm) values ('MMR', 5, 0)")
+        Ui.Run(Sub()
+                   Using f As New frmVaccine
+                       f.Show()
+                       Assert.Equal(2, f.dgvStock.RowCount)
+                       Assert.Equal(2, f.dgvIn.RowCount)
+                   End Using
+               End Sub)
+        Dim alarms = Db.Table("select vacType, vacStockAlarm from tblVacAlarm order by vacType")
+        Assert.Equal({"MMR", "Td"}, alarms.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+        Assert.Equal(5, alarms.Rows(0)(1))
+    End Sub
+
+    Private Sub FillVaccination(f As frmVaccine, name As String, front As String, back As String)
+        f.txtOutName.Text = name
+        f.txtOutPersonNum.Text = front
+        f.txtOutPersonNum2.Text = back
+        For Each pick In {(f.cbOutVacType, "MMR"), (f.cbOutVacName, "프리오릭스"), (f.cbOutLot, "MMR1")}
+            pick.Item1.SelectedIndex = -1
+            pick.Item1.SelectedItem = pick.Item2
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub VaccinationIsRecordedWithChartNumberAndTakesOneFromStock()
+        Db.Reset()
+        Db.AddSupply("MMR", "프리오릭스", "MMR1", 5, NextYear)
+        Db.AddSupply("MMR", "프리오릭스", "MMR0", 0, NextYear)
+        Ui.Run(Sub()
+                   Using f As New frmVaccine
+                       f.Show()
+                       f.cbOutVacType.SelectedItem = "MMR"
+                       Assert.Equal({"프리오릭스"}, f.cbOutVacName.Items.Cast(Of String))
+                       f.cbOutVacName.SelectedItem = "프리오릭스"
+                       ' Only the lots in stock.
+                       Assert.Equal({"MMR1"}, f.cbOutLot.Items.Cast(Of String))
+
+                       f.CheckBox1.Checked = True
+                       FillVaccination(f, "김하나", "900101", "1234567")
+                       f.btnInsert.PerformClick()
+                       Assert.Equal({"입력되었습니다."}, Ui.Messages)
+                       ' The person stays for the next entry; the vaccine fields are cleared.
+                       Assert.Equal("김하나", f.txtOutName.Text)
+                       Assert.Equal("", f.cbOutLot.Text)
+
+                       f.CheckBox1.Checked = False
+                       FillVaccination(f, "이두리", "850505", "2345678")
+                       f.btnInsert.PerformClick()
+                       Assert.Equal("", f.txtOutName.Text)
+                       Assert.Equal(2, f.dgvOut.RowCount)
+                   End Using
+               End Sub)
+        Dim rows = Db.Table("select useChtNum, userPersonalNum, userName from v_VacUse order by useNum")
+        Assert.Equal("0000101", Trim(rows.Rows(0)(0)))
+        Assert.Equal("900101-1", rows.Rows(0)(1))
+        Assert.Equal("0000102", Trim(rows.Rows(1)(0)))
+        Assert.Equal("850505-2", rows.Rows(1)(1))
+        Assert.Equal(3, Db.Stock("프리오릭스", "MMR1"))
+    End Sub
+
+    <Fact>
+    Public Sub NothingIsRecordedForAnUnknownPersonOrAnEmptyField()
+        Db.Reset()
+        Db.AddSupply("MMR", "프리오릭스", "MMR1", 5, NextYear)
+        Ui.Run(Sub()
+                   Using f As New frmVaccine
+                       f.Show()
+                       FillVaccination(f, "김없음", "010101", "3000000")
+                       f.btnInsert.PerformClick()
+                       Assert.Contains("'@useChtNum', which was not supplied", Ui.Messages.Single())
+
+                       FillVaccination(f, "김하나", "", "1234567")
+                       f.btnInsert.PerformClick()
+                       Assert.Single(Ui.Messages)
+                   End Using
+               End Sub)
+        Assert.Equal(0, Db.Table("select * from v_VacUse").Rows.Count)
+        Assert.Equal(5, Db.Stock("프리오릭스", "MMR1"))
+    End Sub
+
+    <Fact>
+    Public Sub SupplyIsRecordedAndAddsToStockThenRefreshClearsTheTab()
+        Db.Reset()
+        Db.Table("insert into tblSupplier(supplierCompany, supplierContact) values ('녹십자', '정대리'), ('녹십자', '한과장'), ('보령백신', '김영업')")
+        Db.AddSupply("Td", "티디퓨어", "TD1", 1, NextYear)
+        Ui.Run(Sub()
+                   Using f As New frmVaccine
+                       f.Show()
+                       f.tbcLeft.SelectedTab = f.tp2Left
+                       f.tp2Left.ScrollControlIntoView(f.btnInIns)
+                       Assert.True(f.tp2Left.ClientRectangle.Contains(f.btnInIns.Bounds))
+
+                       f.cbInCompany.SelectedItem = "녹십자"
+                       Assert.Equal({"정대리", "한과장"}, f.cbInContact.Items.Cast(Of String))
+                       f.cbInContact.SelectedIndex = 1
+                       f.cbInVacType.SelectedItem = "Td"
+                       Assert.Equal({"티디퓨어"}, f.cbInVacName.Items.Cast(Of String))
+                       f.cbInVacName.SelectedIndex = 0
+                       f.txtInLot.Text = "TD2"
+                       f.txtInPrice.Text = "15000"
+                       f.txtInCount.Text = "7"
+                       f.dtpEffective.Value = NextYear
+                       f.btnInIns.PerformClick()
+                       Assert.Equal({"입력되었습니다."}, Ui.Messages)
+                       Assert.False(f.btnInIns.Enabled)
+                       Assert.Equal(2, f.dgvStock.RowCount)
+
+                       f.tbcLeft.SelectedTab = f.tp1Left
+                       f.btnRefresh.PerformClick()
+                       Assert.True(f.btnInIns.Enabled)
+                       Assert.Equal("", f.txtInLot.Text)
+                   End Using
+               End Sub)
+        Assert.Equal(7, Db.Stock("티디퓨어", "TD2"))
+        Assert.Equal("한과장", Db.Scalar("select supplierContact from v_SupplyItem where vacLot = 'TD2'"))
+    End Sub
+
+    <Fact>
+    Public Sub StockAndLotButtonsOpenTheirWindows()
+        Db.Reset()
+        Db.AddSupply("Td", "티디퓨어", "TD1", 1, Date.Today.AddDays(10))
+        Ui.Run(Sub()
+                   Using f As New frmVaccine
+                       f.Show()
+                       f.Button1.PerformClick()
+                       f.Button2.PerformClick()
+                   End Using
+               End Sub)
+        Assert.IsType(Of frmVacStock)(Ui.Dialogs(0))
+        Assert.IsType(Of frmVacList)(Ui.Dialogs(1))
+    End Sub
+
+    <Fact>
+    Public Sub SettingsButtonShowsThePrintDialogThenThePreview()
+        Db.Reset()
+        Db.AddSupply("Td", "티디퓨어", "TD1", 1, NextYear)
+        Ui.Run(Sub()
+                   Using f As New frmVaccine
+                       f.Show()
+                       f.Button3.PerformClick()
+                       Assert.Same(f.PrintDocument1, Ui.Dialogs.OfType(Of PrintPreviewDialog).Single().Document)
+                   End Using
+               End Sub)
+    End Sub
+
+    ''' <summary>Prints the document as the form has it, into pages kept in memory.</summary>
+    Private Function PageCount(document As PrintDocument) As Integer
+        Dim controller As New PreviewPrintController
+        document.PrintController = controller
+        document.Print()
+        Return controller.GetPreviewPageInfo().Length
+    End Function
+
+    <Fact>
+    Public Sub StockPrintBreaksAfterFortyRowsAndCovidPrintHoldsOnlyCovidRows()
+        Db.Reset()
+        For i As Integer = 1 To 45
+            Db.AddSupply("Td", "티디퓨어", $"TD{i:00}", 1, NextYear)
+        Next
+        For i As Integer = 1 To 42
+            Db.AddSupply("코로나19", "코미나티", $"CV{i:00}", 1, NextYear)
+        Next
+        Ui.Run(Sub()
+                   Using f As New frmVaccine
+                       f.Show()
+                       Assert.Equal(87, f.dgvStock.RowCount)
+                       Assert.Equal(3, PageCount(f.PrintDocument1))
+                       ' The next print starts again at the first row.
+                       Assert.Equal(3, PageCount(f.PrintDocument1))
+                       Assert.Equal(2, PageCount(f.PrintDocument2))
+                   End Using
+               End Sub)
+    End Sub
+End Class
