@@ -181,4 +181,24 @@ Public Class VaccineTests
                    End Using
                End Sub)
     End Sub
+    <Fact>
+    Public Sub CovidButtonPrintsOnTheChosenPrinter()
+        Db.Reset()
+        Db.AddSupply("코로나19", "코미나티", "CV01", 1, NextYear)
+        ' The CUPS PDF printer puts each print into ~/PDF.
+        Dim folder = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim before = If(IO.Directory.Exists(folder), IO.Directory.GetFiles(folder).Length, 0)
+        Ui.Run(Sub()
+                   Using f As New frmVaccine
+                       f.Show()
+                       f.Button4.PerformClick()
+                   End Using
+               End Sub)
+        Assert.Single(Ui.Dialogs)
+        Dim deadline = Date.Now.AddSeconds(30)
+        While Date.Now < deadline AndAlso (Not IO.Directory.Exists(folder) OrElse IO.Directory.GetFiles(folder).Length = before)
+            Threading.Thread.Sleep(200)
+        End While
+        Assert.Equal(before + 1, IO.Directory.GetFiles(folder).Length)
+    End Sub
 End Class
