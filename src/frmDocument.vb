@@ -33,10 +33,13 @@ Public Class frmDocument
         If Not Directory.Exists("C:\ScanDocument") Then
             Directory.CreateDirectory("C:\ScanDocument")
         End If
+        If Not Directory.Exists("C:\ScanChart") Then
+            Directory.CreateDirectory("C:\ScanChart")
+        End If
         ' 복사 저장
         Dim ImageData1 As Byte() = CType(My.Resources.ResourceManager.GetObject("medical"), Byte())
         Dim fs1 As FileStream
-        Dim filePath1 As String = "C:\ScanDocument\medical.pdf"
+        Dim filePath1 As String = Path.Combine("C:\ScanDocument", "medical.pdf")
         ' FileMode.Create overwrites medical.pdf on every start, and the save step deletes it
         ' again with the rest of C:\ScanDocument.
         fs1 = New FileStream(filePath1, FileMode.Create)
@@ -80,7 +83,7 @@ Public Class frmDocument
         dgvDocument.Columns.Add(d)
         dgvDocument.Columns.Add(e)
 
-        dgvDocument.Rows.Add(dt.Rows.Count)
+        If dt.Rows.Count > 0 Then dgvDocument.Rows.Add(dt.Rows.Count)
 
         ' The columns have no Name yet while cells are filled, so dgvDocument_CellValueChanged
         ' ignores these writes and no database update is triggered.
@@ -119,7 +122,7 @@ Public Class frmDocument
         dgvDocument.Columns.Add(d)
         dgvDocument.Columns.Add(e)
 
-        dgvDocument.Rows.Add(dt.Rows.Count)
+        If dt.Rows.Count > 0 Then dgvDocument.Rows.Add(dt.Rows.Count)
 
         For i As Integer = 0 To dt.Rows.Count - 1 Step 1
             For j As Integer = 0 To dt.Columns.Count - 1 Step 1
@@ -197,6 +200,7 @@ Public Class frmDocument
         ' never reorders pages by itself.
         lstImage.ListViewItemSorter = New ListViewIndexComparer
         lstImage.InsertionMark.Color = Color.FromArgb(130, 200, 250)
+        DragNDrop()
     End Sub
 
     ''' <summary>
@@ -269,9 +273,9 @@ Public Class frmDocument
         Dim check = MessageBox.Show("문서제목" & txtDocName.Text & "로 PDF파일을 만드시겠습니까?", "알림", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
         If check = DialogResult.OK Then
             Try
-                Dim pdf As String = "C:\ScanDocument\" & txtDocName.Text & ".pdf"
+                Dim pdf As String = Path.Combine("C:\ScanDocument", txtDocName.Text & ".pdf")
                 CreateChart(pdf)
-                pdfDocument.LoadFile("C:\ScanDocument\" & txtDocName.Text & ".pdf")
+                pdfDocument.LoadFile(pdf)
                 pdfDocument.setShowToolbar(False)
                 pdfDocument.setView("Fit")
                 pdfDocument.setLayoutMode("SinglePage")
@@ -290,7 +294,7 @@ Public Class frmDocument
             Exit Sub
         End If
 
-        Dim UpFile As String = "C:\ScanDocument\" & txtDocName.Text & ".pdf"
+        Dim UpFile As String = Path.Combine("C:\ScanDocument", txtDocName.Text & ".pdf")
         Dim FileMi_type As String = String.Empty
         FileMi_type = "application/pdf"
 
@@ -343,7 +347,7 @@ Public Class frmDocument
         ' Removes every file under C:\ScanDocument, including the scanned JPEGs that the list
         ' items point to, so the list must be cleared afterwards.
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(
-            "C:\ScanDocument\",
+            "C:\ScanDocument",
             FileIO.SearchOption.SearchAllSubDirectories, "*.*")
             My.Computer.FileSystem.DeleteFile(foundFile)
         Next foundFile
@@ -383,7 +387,7 @@ Public Class frmDocument
         iEnd = lstImage.Items.Count
         doc.Open()
         While iStart < iEnd
-            Dim jpg = iTextSharp.text.Image.GetInstance(lstImage.Items(iStart).SubItems(1).Text)
+            Dim jpg = iTextSharp.text.Image.GetInstance(File.ReadAllBytes(lstImage.Items(iStart).SubItems(1).Text))
             jpg.ScaleToFit(750.0F, 750.0F)
             doc.Add(jpg)
             doc.NewPage()
@@ -442,8 +446,8 @@ Public Class frmDocument
     End Sub
 
     ''' <summary>
-    ''' Writes the stored PDF bytes to C:\ScanChart\temp.pdf, which OpenImage reads next; that
-    ''' folder is not created in this form.
+    ''' Writes the stored PDF bytes to C:\ScanChart\temp.pdf, which OpenImage reads next; the
+    ''' folder is created at load.
     ''' </summary>
     Private Sub OpenDb()
         Dim cdbCl As New CDB(GetConnectionString)
@@ -454,13 +458,13 @@ Public Class frmDocument
             If dt.Rows.Count > 0 Then
                 Dim bytImg As Byte() = CType(dt.Rows(0).Item("docPdf"), Byte())
                 ''' 복사 저장 '''
-                Dim filePath As String = "C:\ScanChart\temp.pdf"
+                Dim filePath As String = Path.Combine("C:\ScanChart", "temp.pdf")
                 fis = New FileStream(filePath, FileMode.Create)
                 fis.Write(bytImg, 0, bytImg.Length)
                 fis.Close()
                 ''' 복사 저장 end '''
                 cdbCl.close()
-                pdfDocument.LoadFile("C:\ScanChart\temp.pdf")
+                pdfDocument.LoadFile(filePath)
             Else
                 MsgBox("해당 문서를 읽어올 수 없습니다.")
             End If
@@ -475,7 +479,7 @@ Public Class frmDocument
     Private Sub OpenImage()
         lstImage.Clear()
         Dim images As List(Of System.Drawing.Image) = Nothing
-        images = PdfManipulation2.ExtractImages("C:\ScanChart\temp.pdf")
+        images = PdfManipulation2.ExtractImages(Path.Combine("C:\ScanChart", "temp.pdf"))
         lstImage.LargeImageList = pdfList
         pdfList.ColorDepth = ColorDepth.Depth32Bit
         lstImage.LargeImageList.ImageSize = New Size(90, 128)
@@ -491,10 +495,10 @@ Public Class frmDocument
             Dim item As New ListViewItem
             Dim b As New Bitmap(pdfImage)
             item.Tag = ImageNum.ToString
-            b.Save("C:\ScanChart\" & item.Tag & ".jpeg", ImageFormat.Jpeg)
+            b.Save(Path.Combine("C:\ScanChart", item.Tag & ".jpeg"), ImageFormat.Jpeg)
             b.Dispose()
             item.SubItems.Add(ImageNum.ToString)
-            images2.Add("C:\ScanChart\" & item.Tag.ToString & ".jpeg")
+            images2.Add(Path.Combine("C:\ScanChart", item.Tag.ToString & ".jpeg"))
             ImageNum += 1
         Next
         ' Thumbnails are loaded from the saved JPEG files, whose paths also go into
@@ -615,7 +619,7 @@ Public Class frmDocument
         End Try
 
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(
-            "C:\ScanChart\",
+            "C:\ScanChart",
             FileIO.SearchOption.SearchAllSubDirectories, "*.*")
             My.Computer.FileSystem.DeleteFile(foundFile)
         Next foundFile
@@ -636,7 +640,9 @@ Public Class frmDocument
     End Sub
 
     Private Sub picDeletePage_Click(sender As Object, e As EventArgs) Handles picDeletePage.Click
-
+        For Each item As ListViewItem In lstImage.SelectedItems.Cast(Of ListViewItem).ToArray()
+            lstImage.Items.Remove(item)
+        Next
     End Sub
 
     ''' <summary>
@@ -705,7 +711,7 @@ Public Class frmDocument
         ' 복사 저장
         Dim ImageData1 As Byte() = CType(My.Resources.ResourceManager.GetObject("medical"), Byte())
         Dim fs1 As FileStream
-        Dim filePath1 As String = "C:\ScanDocument\medical.pdf"
+        Dim filePath1 As String = Path.Combine("C:\ScanDocument", "medical.pdf")
         fs1 = New FileStream(filePath1, FileMode.Create)
         fs1.Write(ImageData1, 0, ImageData1.Length)
         fs1.Close()

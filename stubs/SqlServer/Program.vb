@@ -27,6 +27,12 @@ Module Program
             i += 1
         End While
 
+        ' The names of the schema scripts, so that result columns keep their spelling.
+        For Each d In ScriptDirs
+            For Each f In IO.Directory.GetFiles(d, "*.sql")
+                TSql.LearnNames(IO.File.ReadAllText(f))
+            Next
+        Next
         Dim listener As New TcpListener(IPAddress.Loopback, port)
         listener.Start()
         Console.WriteLine($"SQL Server stand-in listening on 127.0.0.1:{port}, PostgreSQL at {PgHost}:{PgPort}")

@@ -35,7 +35,7 @@ Namespace Global.TwainLib
             files.Sort(StringComparer.Ordinal)
             Dim stamp As String = DateTime.Now.ToString("yyyyMMddHHmmssfff")
             For i As Integer = 0 To files.Count - 1
-                Dim target As String = "C:\ScanDocument\" & stamp & "_" & (i + 1).ToString() & extension
+                Dim target As String = Path.Combine("C:\ScanDocument", stamp & "_" & (i + 1).ToString() & extension)
                 Using img As Image = Image.FromFile(files(i))
                     img.Save(target, ImageFormat.Jpeg)
                 End Using

@@ -58,8 +58,7 @@ Public Class StockListTests
         Db.AddSupply("BCG", "나중", "LATER", 4, Date.Today.AddYears(2))
         Ui.Run(Sub()
                    Using f As New frmVacStock
-                       f.ShowDialog()
-                       Assert.False(f.Visible)
+                       Assert.Equal(DialogResult.Cancel, f.ShowDialog())
                    End Using
                End Sub)
         Assert.Empty(Ui.Dialogs)

@@ -6,7 +6,9 @@ Imports System.Threading
 ''' <summary>
 ''' Runs test code on one UI thread, as the program runs, and answers the program's modal dialogs:
 ''' a message box is recorded in Messages and answered with Answer (its first button when empty);
-''' any other dialog goes to Responder, or is recorded in Dialogs and closed with OK.
+''' any other dialog goes to Responder, or is recorded in Dialogs and closed with OK. A dialog is
+''' answered once it has stayed open for a tick, so that one which closes itself is left alone. An
+''' exception that the program leaves unhandled fails the test.
 ''' </summary>
 Public Module Ui
     Public ReadOnly Messages As New List(Of String)
@@ -16,10 +18,13 @@ Public Module Ui
 
     Private invoker As Control
     Private ReadOnly seen As New HashSet(Of Form)
+    Private ReadOnly waiting As New HashSet(Of Form)
+    Private unhandled As Exception
 
     Public Sub Run(action As Action)
         If invoker Is Nothing Then Start()
-        Messages.Clear() : Dialogs.Clear() : seen.Clear()
+        Messages.Clear() : Dialogs.Clear() : seen.Clear() : waiting.Clear()
+        unhandled = Nothing
         Answer = "" : Responder = Nothing
         Dim err As Exception = Nothing
         invoker.Invoke(New MethodInvoker(Sub()
@@ -29,6 +34,7 @@ Public Module Ui
                                                  err = ex
                                              End Try
                                          End Sub))
+        If err Is Nothing Then err = unhandled
         If err IsNot Nothing Then ExceptionDispatchInfo.Capture(err).Throw()
     End Sub
 
@@ -44,6 +50,8 @@ Public Module Ui
     Private Sub Start()
         Dim ready As New ManualResetEvent(False)
         Dim t As New Thread(Sub()
+                                Application.SetUnhandledExceptionMode(UnhandledExceptionMode.CatchException)
+                                AddHandler Application.ThreadException, Sub(s, e) unhandled = If(unhandled, e.Exception)
                                 invoker = New Control
                                 invoker.CreateControl()
                                 Dim h = invoker.Handle
@@ -62,6 +70,7 @@ Public Module Ui
     Private Sub Answer_Tick(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
             If Not f.Modal OrElse Not f.Visible OrElse seen.Contains(f) Then Continue For
+            If waiting.Add(f) Then Continue For
             seen.Add(f)
             If f.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))

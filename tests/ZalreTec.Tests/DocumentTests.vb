@@ -1,0 +1,154 @@
+Imports System.IO
+Imports System.Reflection
+
+Public Class DocumentTests
+    ''' <summary>The scanner stand-in's source: three page images told apart by their sizes.</summary>
+    Public Sub New()
+        Dim source = Path.Combine(Path.GetTempPath(), "scansource")
+        If Directory.Exists(source) Then Directory.Delete(source, True)
+        Directory.CreateDirectory(source)
+        Dim sizes = {New Size(40, 60), New Size(80, 50), New Size(30, 30)}
+        For page As Integer = 1 To 3
+            Using bmp As New Bitmap(sizes(page - 1).Width, sizes(page - 1).Height)
+                bmp.Save(Path.Combine(source, $"page{page}.jpg"), Imaging.ImageFormat.Jpeg)
+            End Using
+        Next
+        ZalreTec.My.MySettings.Default.scan = source
+        Db.Reset()
+    End Sub
+
+    ''' <summary>Clicks a picture button as a user can: only while it is enabled.</summary>
+    Private Shared Sub Click(c As Control)
+        Assert.True(c.Enabled, c.Name & " is disabled")
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Sub SelectRow(f As frmDocument, index As Integer)
+        f.dgvDocument.CurrentCell = f.dgvDocument.Rows(index).Cells(2)
+        f.dgvDocument.Rows(index).Selected = True
+    End Sub
+
+    Private Shared Function PageWidths(pdf As Byte()) As Integer()
+        Dim file = Path.GetTempFileName()
+        IO.File.WriteAllBytes(file, pdf)
+        Return PdfManipulation2.ExtractImages(file).Select(Function(i) i.Width).ToArray()
+    End Function
+
+    Private Shared Function StoredWidths() As Integer()
+        Return PageWidths(CType(Db.Scalar("select docPdf from tblDocument"), Byte()))
+    End Function
+
+    Private Shared Sub AddDocument(name As String, done As Boolean)
+        Db.Table("insert into tblDocument(docDate, docPart, docName, docPdf, docProcess) values (@p0, '원무과', @p1, @p2, @p3)",
+                 Date.Today, name, New Byte() {1}, done)
+    End Sub
+
+    <Fact>
+    Public Sub LoadListsOpenDocumentsAndTickingOneCompletesIt()
+        AddDocument("완결", True)
+        AddDocument("미결", False)
+        Ui.Run(Sub()
+                   Using f As New frmDocument
+                       f.Show()
+                       Assert.Equal(2, f.dgvDocument.RowCount)
+                       f.chkProcess.Checked = True
+                       Assert.Equal(3, f.dgvDocument.RowCount)
+                       Dim open = f.dgvDocument.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(4).Value).Trim() = "미결").Index
+                       SelectRow(f, open)
+                       f.dgvDocument.Rows(open).Cells(1).Value = True
+                       Assert.Equal({"완결 처리되었습니다."}, Ui.Messages)
+                   End Using
+               End Sub)
+        Assert.Equal(0, Db.Table("select * from tblDocument where docProcess = 'False'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ScannedPagesAreSavedInTheirDraggedOrderAndTheScanFolderIsEmptied()
+        Ui.Run(Sub()
+                   Using f As New frmDocument
+                       f.Show()
+                       Click(f.picScan)
+                       Assert.Equal(3, f.lstImage.Items.Count)
+                       f.lstImage.Items(1).Selected = True
+                       Assert.Equal(80, f.picSelectedImage.Image.Width)
+                       ' Drag the first page behind the last.
+                       f.lstImage.InsertionMark.Index = 2
+                       f.lstImage.InsertionMark.AppearsAfterItem = True
+                       Dim drop As New DragEventArgs(New DataObject(f.lstImage.Items(0)), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)
+                       GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.lstImage, {drop})
+
+                       f.txtDocName.Text = "접종동의서"
+                       Click(f.picSave)
+                       Assert.Equal("저장 되었습니다.", Ui.Messages.Last())
+                       Assert.Equal(Path.Combine("C:\ScanDocument", "접종동의서.pdf"), f.pdfDocument.src)
+                       Assert.Empty(Directory.GetFiles("C:\ScanDocument"))
+                   End Using
+               End Sub)
+        Assert.Equal({80, 30, 40}, StoredWidths())
+        Assert.Equal("접종동의서", Trim(Db.Scalar("select docName from tblDocument")))
+    End Sub
+
+    <Fact>
+    Public Sub SavingTheSelectedRowUpdatesItAsNotCompleted()
+        AddDocument("동의서", True)
+        Ui.Run(Sub()
+                   Using f As New frmDocument
+                       f.Show()
+                       f.chkProcess.Checked = True
+                       SelectRow(f, 0)
+                       Click(f.picScan)
+                       Click(f.picSave)
+                       Assert.Equal("업데이트 되었습니다.", Ui.Messages.Last())
+                   End Using
+               End Sub)
+        Dim row = Db.Table("select docName, docProcess from tblDocument").Rows.Cast(Of DataRow).Single()
+        Assert.Equal("동의서", Trim(row(0)))
+        Assert.False(CBool(row(1)))
+        Assert.Equal({40, 80, 30}, StoredWidths())
+    End Sub
+
+    <Fact>
+    Public Sub OpenedDocumentLosesADeletedPageOnTheNextSave()
+        AddDocument("문서", False)
+        Ui.Run(Sub()
+                   Using f As New frmDocument
+                       f.Show()
+                       SelectRow(f, 0)
+                       Click(f.picScan)
+                       Click(f.picSave)
+                       Click(f.btnIni)
+                       SelectRow(f, 0)
+                       Click(f.picOpen)
+                       Assert.Equal(Path.Combine("C:\ScanChart", "temp.pdf"), f.pdfDocument.src)
+                       Assert.Equal(3, f.lstImage.Items.Count)
+                       f.lstImage.Items(1).Selected = True
+                       Click(f.picDeletePage)
+                       Assert.Equal(2, f.lstImage.Items.Count)
+                       Click(f.picSave)
+                   End Using
+               End Sub)
+        Assert.Equal({40, 30}, StoredWidths())
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesTheDocumentOnlyAfterYes()
+        AddDocument("삭제대상", False)
+        Ui.Run(Sub()
+                   Using f As New frmDocument
+                       f.Show()
+                       SelectRow(f, 0)
+                       f.dgvDocument.Rows(0).Cells(2).Selected = True
+                       GetType(frmDocument).GetMethod("dgvDocument_CellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.dgvDocument, New DataGridViewCellEventArgs(2, 0)})
+                       Ui.Answer = "No"
+                       Click(f.picDeletePdf)
+                       Assert.Equal("문서 삭제가 취소되었습니다.", Ui.Messages.Last())
+                       Assert.Equal(2, f.dgvDocument.RowCount)
+                       SelectRow(f, 0)
+                       Ui.Answer = "Yes"
+                       Click(f.picDeletePdf)
+                       Assert.Equal(1, f.dgvDocument.RowCount)
+                   End Using
+               End Sub)
+        Assert.Equal(0, Db.Table("select * from tblDocument").Rows.Count)
+    End Sub
+End Class
