@@ -1,7 +1,7 @@
 #!/usr/bin/env bash
 # The project's one entry point:
 #   bash run.sh setup   installs what a new machine lacks (Debian packages)
-#   bash run.sh services  starts PostgreSQL, the SQL Server stand-in and CUPS
+#   bash run.sh services  starts PostgreSQL, the SQL Server stand-in, CUPS and vsftpd
 #   bash run.sh start   starts PostgreSQL, the SQL Server stand-in and CUPS, then the program under Xvfb
 #   bash run.sh test    the same services, then builds and runs the tests
 set -euo pipefail
@@ -29,6 +29,29 @@ services() {
     dotnet build -nologo -v q stubs/SqlServer/SqlServer.vbproj >/dev/null
     nohup dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll src stubs/SqlServer >run/sqlserver.log 2>&1 &
     for i in $(seq 30); do listening 1433 && break; sleep 1; done
+  fi
+  # vsftpd on 127.0.0.1:2121 (anonymous, passive), serving run/ftp, for the FtpEx tests.
+  if ! listening 2121; then
+    mkdir -p run/ftp /var/run/vsftpd/empty
+    cat >run/vsftpd.conf <<CONF
+listen=YES
+listen_address=127.0.0.1
+listen_port=2121
+background=YES
+anonymous_enable=YES
+no_anon_password=NO
+local_enable=NO
+write_enable=NO
+anon_root=$ROOT/run/ftp
+pasv_enable=YES
+pasv_address=127.0.0.1
+pasv_min_port=40000
+pasv_max_port=40100
+seccomp_sandbox=NO
+secure_chroot_dir=/var/run/vsftpd/empty
+CONF
+    vsftpd run/vsftpd.conf
+    for i in $(seq 10); do listening 2121 && break; sleep 1; done
   fi
   # CUPS with its PDF printer, so that a print lands as a PDF file.
   if ! listening 631; then (cupsd || true); sleep 1; fi
