@@ -171,11 +171,7 @@ Public Class TdsSession
                     Return Connect(user, password, database)
                 Catch ex2 As PostgresException When ex2.SqlState = "3D000"
                 End Try
-                Using admin = Connect(user, password, "postgres")
-                    Using cmd As New NpgsqlCommand($"CREATE DATABASE ""{database.ToLowerInvariant()}""", admin)
-                        cmd.ExecuteNonQuery()
-                    End Using
-                End Using
+                OnPostgres(user, password, $"CREATE DATABASE ""{database.ToLowerInvariant()}""")
                 Try
                     Dim conn = Connect(user, password, database)
                     RunScript(conn, TSql.Prelude)
@@ -185,16 +181,18 @@ Public Class TdsSession
                     Return conn
                 Catch
                     NpgsqlConnection.ClearAllPools()
-                    Using admin = Connect(user, password, "postgres")
-                        Using cmd As New NpgsqlCommand($"DROP DATABASE ""{database.ToLowerInvariant()}"" WITH (FORCE)", admin)
-                            cmd.ExecuteNonQuery()
-                        End Using
-                    End Using
+                    OnPostgres(user, password, $"DROP DATABASE ""{database.ToLowerInvariant()}"" WITH (FORCE)")
                     Throw
                 End Try
             End SyncLock
         End Try
     End Function
+
+    Private Shared Sub OnPostgres(user As String, password As String, sql As String)
+        Using admin = Connect(user, password, "postgres"), cmd As New NpgsqlCommand(sql, admin)
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
 
     Private Shared Function Connect(user As String, password As String, database As String) As NpgsqlConnection
         Dim csb As New NpgsqlConnectionStringBuilder With {

@@ -7,9 +7,18 @@ Public Class DocumentTests
         Dim source = Path.Combine(Path.GetTempPath(), "scansource")
         If Directory.Exists(source) Then Directory.Delete(source, True)
         Directory.CreateDirectory(source)
-        Dim sizes = {New Size(40, 60), New Size(80, 50), New Size(30, 30)}
+        ' The first page is noise, large enough that its PDF is sent to the database in chunks.
+        Dim sizes = {New Size(400, 600), New Size(80, 50), New Size(30, 30)}
+        Dim noise As New Random(1)
         For page As Integer = 1 To 3
             Using bmp As New Bitmap(sizes(page - 1).Width, sizes(page - 1).Height)
+                If page = 1 Then
+                    For x As Integer = 0 To bmp.Width - 1
+                        For y As Integer = 0 To bmp.Height - 1
+                            bmp.SetPixel(x, y, Color.FromArgb(noise.Next(256), noise.Next(256), noise.Next(256)))
+                        Next
+                    Next
+                End If
                 bmp.Save(Path.Combine(source, $"page{page}.jpg"), Imaging.ImageFormat.Jpeg)
             End Using
         Next
@@ -84,7 +93,7 @@ Public Class DocumentTests
                        Assert.Empty(Directory.GetFiles("C:\ScanDocument"))
                    End Using
                End Sub)
-        Assert.Equal({80, 30, 40}, StoredWidths())
+        Assert.Equal({80, 30, 400}, StoredWidths())
         Assert.Equal("접종동의서", Trim(Db.Scalar("select docName from tblDocument")))
     End Sub
 
@@ -104,7 +113,7 @@ Public Class DocumentTests
         Dim row = Db.Table("select docName, docProcess from tblDocument").Rows.Cast(Of DataRow).Single()
         Assert.Equal("동의서", Trim(row(0)))
         Assert.False(CBool(row(1)))
-        Assert.Equal({40, 80, 30}, StoredWidths())
+        Assert.Equal({400, 80, 30}, StoredWidths())
     End Sub
 
     <Fact>
@@ -127,7 +136,7 @@ Public Class DocumentTests
                        Click(f.picSave)
                    End Using
                End Sub)
-        Assert.Equal({40, 30}, StoredWidths())
+        Assert.Equal({400, 30}, StoredWidths())
     End Sub
 
     <Fact>

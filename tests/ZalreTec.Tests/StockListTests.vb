@@ -1,13 +1,4 @@
-Imports System.Drawing.Printing
-
 Public Class StockListTests
-    Private Shared Function PageCount(document As PrintDocument) As Integer
-        Dim controller As New PreviewPrintController
-        document.PrintController = controller
-        document.Print()
-        Return controller.GetPreviewPageInfo().Length
-    End Function
-
     <Fact>
     Public Sub LotListShowsStockByTypeAllTickedAndPreviewsOnlyTickedRows()
         Db.Reset()

@@ -47,6 +47,14 @@ Public Module Ui
         End While
     End Sub
 
+    ''' <summary>Prints the document as the form has it, into pages kept in memory.</summary>
+    Public Function PageCount(document As Drawing.Printing.PrintDocument) As Integer
+        Dim controller As New Drawing.Printing.PreviewPrintController
+        document.PrintController = controller
+        document.Print()
+        Return controller.GetPreviewPageInfo().Length
+    End Function
+
     Private Sub Start()
         Dim ready As New ManualResetEvent(False)
         Dim t As New Thread(Sub()

@@ -1,5 +1,3 @@
-Imports System.Drawing.Printing
-
 Public Class VaccineTests
     Private ReadOnly NextYear As Date = Date.Today.AddYears(1)
 
@@ -152,14 +150,6 @@ Public Class VaccineTests
                    End Using
                End Sub)
     End Sub
-
-    ''' <summary>Prints the document as the form has it, into pages kept in memory.</summary>
-    Private Function PageCount(document As PrintDocument) As Integer
-        Dim controller As New PreviewPrintController
-        document.PrintController = controller
-        document.Print()
-        Return controller.GetPreviewPageInfo().Length
-    End Function
 
     <Fact>
     Public Sub StockPrintBreaksAfterFortyRowsAndCovidPrintHoldsOnlyCovidRows()
