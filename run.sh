@@ -21,7 +21,10 @@ listening() { (exec 3<>"/dev/tcp/127.0.0.1/$1") 2>/dev/null; }
 
 services() {
   # PostgreSQL, with the user that the program's app.config logs in as.
-  if ! listening 5432; then pg_ctlcluster 15 main start; fi
+  if ! listening 5432; then
+    pg_lsclusters -h | grep -q "^15 main" || pg_createcluster 15 main
+    pg_ctlcluster 15 main start
+  fi
   for i in $(seq 30); do listening 5432 && break; sleep 1; done
   su postgres -c "psql -qtAc \"DO \\\$\\\$BEGIN IF NOT EXISTS (SELECT 1 FROM pg_roles WHERE rolname='clinic_user') THEN CREATE ROLE clinic_user LOGIN CREATEDB PASSWORD 'clinic_pass'; END IF; END\\\$\\\$\"" >/dev/null
   # The SQL Server stand-in on 127.0.0.1:1433.

@@ -15,7 +15,7 @@ Public Class frmDocument
     ''' <summary>The key of the next page thumbnail; ImageNum2 numbers the thumbnails that OpenImage rebuilds.</summary>
     Dim ImageNum As Integer
     Dim ImageNum2 As Integer
-    ''' <summary>How often picOpen has run; DragNDrop attaches its handlers on the first.</summary>
+    ''' <summary>How often DragNDrop has run, after a scan or an open; it attaches its handlers on the first.</summary>
     Dim pressOpenCount As Integer
 
     ''' <summary>

@@ -2,7 +2,6 @@
 ' had here: a plain control that shows the name of the file it was given.
 Imports System.ComponentModel
 Imports System.IO
-Imports System.Windows.Forms
 
 Namespace Global.AxAcroPDFLib
 

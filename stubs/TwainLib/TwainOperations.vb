@@ -1,10 +1,7 @@
 ' Stand-in for TwainLib, the scanner (a device): the source is a folder of page images, and a
 ' "scan" copies each image of that folder into C:\ScanDocument as a JPEG.
-Imports System.Collections.Generic
-Imports System.Drawing
 Imports System.Drawing.Imaging
 Imports System.IO
-Imports System.Windows.Forms
 
 Namespace Global.TwainLib
 
