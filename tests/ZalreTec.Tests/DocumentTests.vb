@@ -3,8 +3,9 @@ Imports System.Reflection
 
 Public Class DocumentTests
     ''' <summary>The scanner stand-in's source: three page images told apart by their sizes.</summary>
+    Private ReadOnly source As String = Path.Combine(Path.GetTempPath(), "scansource")
+
     Public Sub New()
-        Dim source = Path.Combine(Path.GetTempPath(), "scansource")
         If Directory.Exists(source) Then Directory.Delete(source, True)
         Directory.CreateDirectory(source)
         ' The first page is noise, large enough that its PDF is sent to the database in chunks.
@@ -76,6 +77,15 @@ Public Class DocumentTests
         Ui.Run(Sub()
                    Using f As New frmDocument
                        f.Show()
+                       ' The source is chosen in the scanner stand-in's folder dialog and kept in the settings.
+                       ZalreTec.My.MySettings.Default.scan = ""
+                       Ui.Responder = Sub(dialog)
+                                          Dim chooser = CType(dialog.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), FolderBrowserDialog)
+                                          chooser.SelectedPath = source
+                                          dialog.DialogResult = DialogResult.OK
+                                      End Sub
+                       Click(f.picSetting)
+                       Assert.Equal(source, ZalreTec.My.MySettings.Default.scan)
                        Click(f.picScan)
                        Assert.Equal(3, f.lstImage.Items.Count)
                        f.lstImage.Items(1).Selected = True
