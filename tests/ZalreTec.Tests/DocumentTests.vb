@@ -158,6 +158,7 @@ Public Class DocumentTests
                        SelectRow(f, 0)
                        f.dgvDocument.Rows(0).Cells(2).Selected = True
                        GetType(frmDocument).GetMethod("dgvDocument_CellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.dgvDocument, New DataGridViewCellEventArgs(2, 0)})
+                       Assert.Equal(Path.Combine("C:\ScanChart", "temp.pdf"), f.pdfDocument.src)
                        Ui.Answer = "No"
                        Click(f.picDeletePdf)
                        Assert.Equal("문서 삭제가 취소되었습니다.", Ui.Messages.Last())

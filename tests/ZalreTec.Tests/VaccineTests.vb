@@ -191,4 +191,16 @@ Public Class VaccineTests
         End While
         Assert.Equal(before + 1, IO.Directory.GetFiles(folder).Length)
     End Sub
+    <Fact>
+    Public Sub DeletingASupplyOrAVaccinationTakesBackItsStock()
+        Db.Reset()
+        Db.AddSupply("MMR", "프리오릭스", "MMR1", 5, NextYear)
+        Db.AddSupply("MMR", "프리오릭스", "MMR1", 3, NextYear)
+        Db.Table("insert into v_VacUse(useDate, userName, userPersonalNum, vacType, vacName, vacLot, useInputTime, useType) values (@p0, '김하나', '900101-1', 'MMR', '프리오릭스', 'MMR1', @p0, 'False')", Date.Today)
+        Assert.Equal(7, Db.Stock("프리오릭스", "MMR1"))
+        Db.Table("delete from v_VacUse")
+        Assert.Equal(8, Db.Stock("프리오릭스", "MMR1"))
+        Db.Table("delete from v_SupplyItem where supplyWarehousing = 3")
+        Assert.Equal(5, Db.Stock("프리오릭스", "MMR1"))
+    End Sub
 End Class
