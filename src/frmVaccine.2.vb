@@ -510,39 +510,28 @@ Partial Public Class frmVaccine
 
 #Region "Grids and lists"
 
+    ' The grids take their Korean headers from the column names, which stay when a grid on a
+    ' hidden tab page makes its columns anew as it is first shown.
+
     '접종대장 - 최근 20건
     Private Sub ViewTable()
-        Dim qstr = "select * from v_VacUse order by useNum DESC"
+        Dim qstr = "select useDate as 접종일, useChtNum as 차트번호, userName as 이름, userPersonalNum as 주민번호, vacType as 백신종류, vacName as 백신명, vacLot as 로트번호, useInputTime as 입력시간, useType as 상태 from v_VacUse order by useNum DESC"
         dp = New SqlClient.SqlDataAdapter(qstr, GetConnectionString)
         ds = New DataSet
         dp.Fill(ds, iPage, 20, "VacUse")
         dgvOut.DataSource = ds.Tables(0)
-        SetHeaders(dgvOut, {"", "접종일", "차트번호", "이  름", "주민번호", "백신종류", "백신명", "로트번호", "입력시간", "상태"})
     End Sub
 
     '입고대장
     Private Sub ViewTable2()
         Dim mdb As New CDB(GetConnectionString)
-        dgvIn.DataSource = mdb.GetDataTable("select * from v_SupplyItem order by supplyDate DESC, supplyNum DESC")
-        SetHeaders(dgvIn, {"", "  날  짜", "거래처", "담당자", "물품종류", "품   명", "로트번호", "단   가", "수량", "유효기간", "비고"})
+        dgvIn.DataSource = mdb.GetDataTable("select supplyDate as 날짜, supplierCompany as 거래처, supplierContact as 담당자, supplyType as 물품종류, supplyName as 품명, vacLot as 로트번호, supplyPrice as 단가, supplyWarehousing as 수량, supplyEffective as 유효기간, supplyEtc as 비고 from v_SupplyItem order by supplyDate DESC, supplyNum DESC")
     End Sub
 
     '재고 백신
     Private Sub ViewTable3()
         Dim mdb As New CDB(GetConnectionString)
-        dgvStock.DataSource = mdb.GetDataTable("select vacType, vacName, vacLot, vacStock, vacEffective from tblVaccine where vacStock > 0 order by vacType, vacName")
-        SetHeaders(dgvStock, {"백신종류", "백신명", "로트번호", "재고", "유효기간"})
-    End Sub
-
-    ''' <summary>
-    ''' Names the columns in order; an empty name hides the column.
-    ''' </summary>
-    Private Sub SetHeaders(dgv As DataGridView, headers As String())
-        For c As Integer = 0 To headers.Length - 1
-            dgv.Columns(c).Visible = headers(c) <> ""
-            dgv.Columns(c).HeaderText = headers(c)
-            dgv.Columns(c).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-        Next
+        dgvStock.DataSource = mdb.GetDataTable("select vacType as 백신종류, vacName as 백신명, vacLot as 로트번호, vacStock as 재고, vacEffective as 유효기간 from tblVaccine where vacStock > 0 order by vacType, vacName")
     End Sub
 
     '선택한 종류 중 재고가 있는 백신명

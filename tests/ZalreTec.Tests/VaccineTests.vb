@@ -12,6 +12,11 @@ Public Class VaccineTests
                        f.Show()
                        Assert.Equal(2, f.dgvStock.RowCount)
                        Assert.Equal(2, f.dgvIn.RowCount)
+                       ' Headers stay when the hidden tab pages are first shown.
+                       f.tbcRight.SelectedTab = f.tp3Right
+                       f.tbcRight.SelectedTab = f.tp2Right
+                       Assert.Equal("백신종류", f.dgvStock.Columns(0).HeaderText)
+                       Assert.Equal("거래처", f.dgvIn.Columns(1).HeaderText)
                    End Using
                End Sub)
         Dim alarms = Db.Table("select vacType, vacStockAlarm from tblVacAlarm order by vacType")
