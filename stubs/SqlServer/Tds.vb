@@ -187,7 +187,7 @@ Public Class RpcReader
             Case &H28
                 pgType = NpgsqlDbType.Date
                 If data Is Nothing Then Return Nothing
-                Return Date.MinValue.AddDays(data(0) Or (data(1) << 8) Or (data(2) << 16))
+                Return Date.MinValue.AddDays(data(0) Or (CInt(data(1)) << 8) Or (CInt(data(2)) << 16))
             Case &H6F
                 pgType = NpgsqlDbType.Timestamp
                 If data Is Nothing Then Return Nothing
@@ -200,7 +200,7 @@ Public Class RpcReader
                 Dim time(7) As Byte
                 Array.Copy(data, time, timeLength)
                 Dim units As Long = BitConverter.ToInt64(time, 0)
-                Dim days As Integer = data(timeLength) Or (data(timeLength + 1) << 8) Or (data(timeLength + 2) << 16)
+                Dim days As Integer = data(timeLength) Or (CInt(data(timeLength + 1)) << 8) Or (CInt(data(timeLength + 2)) << 16)
                 Return Date.MinValue.AddDays(days).AddTicks(units * CLng(Math.Pow(10, 7 - scale)))
             Case &H6A, &H6C
                 pgType = NpgsqlDbType.Numeric

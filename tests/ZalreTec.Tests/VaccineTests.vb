@@ -1,5 +1,6 @@
 Public Class VaccineTests
     Private ReadOnly NextYear As Date = Date.Today.AddYears(1)
+    Private ReadOnly LastMonth As Date = Date.Today.AddDays(-33)
 
     <Fact>
     Public Sub LoadFillsTheGridsAndAddsAlarmRowsOfTheTypesInStock()
@@ -50,6 +51,7 @@ Public Class VaccineTests
 
                        f.CheckBox1.Checked = True
                        FillVaccination(f, "김하나", "900101", "1234567")
+                       f.dtpUse.Value = LastMonth
                        f.btnInsert.PerformClick()
                        Assert.Equal({"입력되었습니다."}, Ui.Messages)
                        ' The person stays for the next entry; the vaccine fields are cleared.
@@ -61,11 +63,13 @@ Public Class VaccineTests
                        f.btnInsert.PerformClick()
                        Assert.Equal("", f.txtOutName.Text)
                        Assert.Equal(2, f.dgvOut.RowCount)
+                       Assert.Equal(LastMonth, f.dgvOut.Rows(1).Cells(0).Value)
                    End Using
                End Sub)
-        Dim rows = Db.Table("select useChtNum, userPersonalNum, userName from v_VacUse order by useNum")
+        Dim rows = Db.Table("select useChtNum, userPersonalNum, userName, useDate from v_VacUse order by useNum")
         Assert.Equal("0000101", Trim(rows.Rows(0)(0)))
         Assert.Equal("900101-1", rows.Rows(0)(1))
+        Assert.Equal(LastMonth, rows.Rows(0)(3))
         Assert.Equal("0000102", Trim(rows.Rows(1)(0)))
         Assert.Equal("850505-2", rows.Rows(1)(1))
         Assert.Equal(3, Db.Stock("프리오릭스", "MMR1"))
@@ -112,6 +116,7 @@ Public Class VaccineTests
                        f.txtInLot.Text = "TD2"
                        f.txtInPrice.Text = "15000"
                        f.txtInCount.Text = "7"
+                       f.dtpIn.Value = LastMonth
                        f.dtpEffective.Value = NextYear
                        f.btnInIns.PerformClick()
                        Assert.Equal({"입력되었습니다."}, Ui.Messages)
@@ -125,7 +130,8 @@ Public Class VaccineTests
                    End Using
                End Sub)
         Assert.Equal(7, Db.Stock("티디퓨어", "TD2"))
-        Assert.Equal("한과장", Db.Scalar("select supplierContact from v_SupplyItem where vacLot = 'TD2'"))
+        Dim supply = Db.Table("select supplierContact, supplyDate, supplyEffective from v_SupplyItem where vacLot = 'TD2'").Rows(0)
+        Assert.Equal({"한과장", LastMonth, NextYear}, supply.ItemArray)
     End Sub
 
     <Fact>
