@@ -10,7 +10,7 @@ ROOT=$PWD
 mkdir -p run
 
 setup() {
-  local pkgs="mono-complete xvfb xauth fonts-nanum postgresql cups printer-driver-cups-pdf vsftpd"
+  local pkgs="mono-complete xvfb xauth fonts-nanum postgresql cups printer-driver-cups-pdf vsftpd poppler-utils"
   if ! dpkg -s $pkgs >/dev/null 2>&1; then
     apt-get update
     DEBIAN_FRONTEND=noninteractive apt-get install -y $pkgs

@@ -434,6 +434,8 @@ Partial Public Class frmVaccine
     '설정 - 프린터와 용지를 고른 뒤 재고 목록 미리보기
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         If PrintDialog1.ShowDialog() = DialogResult.OK Then
+            ' The dialog's OK may leave a printing controller on the document; the preview needs its own.
+            PrintDocument1.PrintController = Nothing
             PrintPreviewDialog1.ShowDialog()
             ' Closing the preview resets paging so the next print starts again at the first row.
             cnt = 0
@@ -476,7 +478,7 @@ Partial Public Class frmVaccine
         Dim widths() As Integer = {150, 210, 100, 50, 90}
         Dim rowHeight As Integer = 18
         Dim y As Integer = 140
-        Dim drawFormat As New StringFormat With {.Alignment = StringAlignment.Near, .LineAlignment = StringAlignment.Center}
+        Dim drawFormat As New StringFormat With {.Alignment = StringAlignment.Near, .LineAlignment = StringAlignment.Center, .FormatFlags = StringFormatFlags.NoClip}
         Dim drawRow = Sub(cellText As Func(Of Integer, String), font As Font)
                           Dim x As Integer = 40
                           For c As Integer = 0 To widths.Length - 1

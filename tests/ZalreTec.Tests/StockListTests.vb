@@ -7,7 +7,8 @@ Public Class StockListTests
         Next
         Db.AddSupply("MMR", "프리오릭스", "MMR1", 1, Date.Today.AddYears(1))
         Db.AddSupply("BCG", "비씨지", "BCG0", 0, Date.Today.AddYears(1))
-        Ui.Run(Sub()
+        Dim lots As New List(Of String)
+        Dim printed = PrintedText(Sub()
                    Using f As New frmVacList
                        f.Show()
                        Dim rows = f.dgvVacList.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList()
@@ -17,12 +18,20 @@ Public Class StockListTests
                        Assert.Equal(2, PageCount(f.PrintDocument1))
                        rows(0).Cells(0).Value = False
                        rows(1).Cells(0).Value = False
+                       lots.AddRange(rows.Take(3).Select(Function(r) CStr(r.Cells(2).Value)))
                        Assert.Equal(1, PageCount(f.PrintDocument1))
+
+                       ' What the preview's print button does on Windows; Mono's button prints nothing.
+                       f.PrintDocument1.Print()
 
                        f.Button1.PerformClick()
                        Assert.Same(f.PrintDocument1, Ui.Dialogs.OfType(Of PrintPreviewDialog).Single().Document)
                    End Using
                End Sub)
+        Assert.Contains("티디퓨어", printed)
+        Assert.DoesNotContain(lots(0), printed)
+        Assert.DoesNotContain(lots(1), printed)
+        Assert.Contains(lots(2), printed)
     End Sub
 
     <Fact>

@@ -50,9 +50,39 @@ Public Module Ui
     ''' <summary>Prints the document as the form has it, into pages kept in memory.</summary>
     Public Function PageCount(document As Drawing.Printing.PrintDocument) As Integer
         Dim controller As New Drawing.Printing.PreviewPrintController
+        Dim previous = document.PrintController
         document.PrintController = controller
         document.Print()
+        document.PrintController = previous
         Return controller.GetPreviewPageInfo().Length
+    End Function
+
+    ''' <summary>
+    ''' Runs the steps and returns the text of what they printed on the CUPS PDF printer, which puts
+    ''' each print into ~/PDF; Nothing when no print arrives within the given seconds.
+    ''' </summary>
+    Public Function PrintedText(steps As Action, Optional seconds As Integer = 30) As String
+        Dim folder = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim files = Function() If(IO.Directory.Exists(folder), IO.Directory.GetFiles(folder), {})
+        Dim before = files()
+        Run(steps)
+        Dim deadline = Date.Now.AddSeconds(seconds)
+        While Date.Now < deadline
+            ' The file is complete once CUPS has no job left.
+            Dim added = files().Except(before).FirstOrDefault()
+            If added IsNot Nothing AndAlso Output("lpstat", "-o") = "" Then Return Output("pdftotext", $"""{added}"" -")
+            Thread.Sleep(200)
+        End While
+        Return Nothing
+    End Function
+
+    Private Function Output(command As String, arguments As String) As String
+        Dim info As New ProcessStartInfo(command, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p = Process.Start(info)
+            Dim text = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return text
+        End Using
     End Function
 
     Private Sub Start()

@@ -149,17 +149,34 @@ Public Class VaccineTests
         Assert.IsType(Of frmVacList)(Ui.Dialogs(1))
     End Sub
 
+    ''' <summary>Answers a print dialog as a user does, with its OK button.</summary>
+    Private Shared Sub PressOk(dialog As Form)
+        dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+    End Sub
+
     <Fact>
-    Public Sub SettingsButtonShowsThePrintDialogThenThePreview()
+    Public Sub SettingsButtonPreviewsTheStockListWithoutPrintingIt()
         Db.Reset()
         Db.AddSupply("Td", "티디퓨어", "TD1", 1, NextYear)
-        Ui.Run(Sub()
-                   Using f As New frmVaccine
-                       f.Show()
-                       f.Button3.PerformClick()
-                       Assert.Same(f.PrintDocument1, Ui.Dialogs.OfType(Of PrintPreviewDialog).Single().Document)
-                   End Using
-               End Sub)
+        Dim pages As Integer = -1
+        Dim printed = PrintedText(Sub()
+                                      Using f As New frmVaccine
+                                          f.Show()
+                                          Ui.Responder = Sub(dialog)
+                                                             If TypeOf dialog Is PrintPreviewDialog Then
+                                                                 Dim preview = CType(dialog, PrintPreviewDialog).PrintPreviewControl
+                                                                 Dim pageInfos = CType(GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(preview), Array)
+                                                                 pages = If(pageInfos Is Nothing, 0, pageInfos.Length)
+                                                                 dialog.Close()
+                                                             Else
+                                                                 PressOk(dialog)
+                                                             End If
+                                                         End Sub
+                                          f.Button3.PerformClick()
+                                      End Using
+                                  End Sub, 5)
+        Assert.Equal(1, pages)
+        Assert.Null(printed)
     End Sub
 
     <Fact>
@@ -183,24 +200,20 @@ Public Class VaccineTests
                End Sub)
     End Sub
     <Fact>
-    Public Sub CovidButtonPrintsOnTheChosenPrinter()
+    Public Sub CovidButtonPrintsTheCovidRowsOnTheChosenPrinter()
         Db.Reset()
         Db.AddSupply("코로나19", "코미나티", "CV01", 1, NextYear)
-        ' The CUPS PDF printer puts each print into ~/PDF.
-        Dim folder = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim before = If(IO.Directory.Exists(folder), IO.Directory.GetFiles(folder).Length, 0)
-        Ui.Run(Sub()
-                   Using f As New frmVaccine
-                       f.Show()
-                       f.Button4.PerformClick()
-                   End Using
-               End Sub)
-        Assert.Single(Ui.Dialogs)
-        Dim deadline = Date.Now.AddSeconds(30)
-        While Date.Now < deadline AndAlso (Not IO.Directory.Exists(folder) OrElse IO.Directory.GetFiles(folder).Length = before)
-            Threading.Thread.Sleep(200)
-        End While
-        Assert.Equal(before + 1, IO.Directory.GetFiles(folder).Length)
+        Db.AddSupply("Td", "티디퓨어", "TD1", 1, NextYear)
+        Dim text = PrintedText(Sub()
+                                   Using f As New frmVaccine
+                                       f.Show()
+                                       Ui.Responder = AddressOf PressOk
+                                       f.Button4.PerformClick()
+                                   End Using
+                               End Sub)
+        Assert.Contains("CV01", text)
+        Assert.Contains("코로나19", text)
+        Assert.DoesNotContain("TD1", text)
     End Sub
     <Fact>
     Public Sub DeletingASupplyOrAVaccinationTakesBackItsStock()
