@@ -205,10 +205,11 @@ Public Class frmDocument
 
     ''' <summary>
     ''' Commits the checkbox edit at once so CellValueChanged fires on the click rather than
-    ''' when the cell loses focus.
+    ''' when the cell loses focus. Mono marks no checkbox cell dirty, so there the content click
+    ''' commits it.
     ''' </summary>
-    Public Sub dgvDocument_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvDocument.CurrentCellDirtyStateChanged
-        If dgvDocument.IsCurrentCellDirty Then
+    Public Sub dgvDocument_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvDocument.CurrentCellDirtyStateChanged, dgvDocument.CellContentClick
+        If dgvDocument.IsCurrentCellDirty OrElse dgvDocument.IsCurrentCellInEditMode Then
             'CheckBox 상태를 DataBase에 저장
             dgvDocument.CommitEdit(DataGridViewDataErrorContexts.Commit)
         End If
@@ -249,6 +250,8 @@ Public Class frmDocument
             ' After the update the list is rebuilt, so in the open-only view a document just
             ' marked complete drops out of the grid.
             dgvDocument.Invalidate()
+            ' Leaves edit mode, so that clearing the rows does not commit the cell once more.
+            dgvDocument.CancelEdit()
             If chkProcess.Checked Then
                 PresentListAll()
                 dgvDocumentDesign()
@@ -506,7 +509,7 @@ Public Class frmDocument
         For Each imageazz As String In images2
             Dim item As New ListViewItem
             Dim c As New Bitmap(imageazz)
-            pdfList.Images.Add(ImageNum2.ToString, c)
+            pdfList.Images.Add(ImageNum2.ToString, New Bitmap(c))
             c.Dispose()
             item.ImageKey = ImageNum2.ToString
             item.SubItems.Add(imageazz)
@@ -580,7 +583,7 @@ Public Class frmDocument
         Dim dragItem As ListViewItem = e.Data.GetData(GetType(ListViewItem))
         ' The clone is inserted before the original is removed. For example, dragging A after
         ' C in A, B, C inserts at 3, giving A, B, C, A', then removing A leaves B, C, A'.
-        lstImage.Items.Insert(index, dragItem.Clone())
+        lstImage.Items.Insert(index, dragItem.Clone()).ImageKey = dragItem.ImageKey
         lstImage.Items.Remove(dragItem)
     End Sub
 

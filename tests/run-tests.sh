@@ -8,7 +8,7 @@ packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //'
 runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 cd tests/ZalreTec.Tests/bin/Debug
 rm -f results.xml
-timeout 1800 xvfb-run -a -s "-screen 0 1920x1200x24" mono "$runner" ZalreTec.Tests.dll -noshadow -parallel none -xml results.xml
+timeout 1800 xvfb-run -a -s "-screen 0 1920x1200x24" mono "$runner" ZalreTec.Tests.exe -noshadow -parallel none -xml results.xml
 rc=$?
 [ -f results.xml ] || { echo "0 passed, 1 failed"; exit 1; }
 count() { grep -o "<assembly [^>]*" results.xml | grep -o " $1=\"[0-9]*\"" | head -1 | grep -o "[0-9]*"; }

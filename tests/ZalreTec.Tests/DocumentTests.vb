@@ -38,6 +38,24 @@ Public Class DocumentTests
         f.dgvDocument.Rows(index).Selected = True
     End Sub
 
+    ''' <summary>Clicks a grid cell as the mouse does: down, up, then the click events.</summary>
+    Private Shared Sub ClickCell(grid As DataGridView, column As Integer, row As Integer)
+        Dim cell = grid.GetCellDisplayRectangle(column, row, False)
+        Dim args As New MouseEventArgs(MouseButtons.Left, 1, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0)
+        For Each handler In {"OnMouseDown", "OnMouseUp", "OnClick", "OnMouseClick"}
+            GetType(Control).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {args})
+        Next
+    End Sub
+
+    ''' <summary>Draws each page's thumbnail as the list paints it.</summary>
+    Private Shared Sub DrawThumbnails(f As frmDocument)
+        Using bmp As New Bitmap(90, 128), g = Graphics.FromImage(bmp)
+            For Each item As ListViewItem In f.lstImage.Items
+                f.lstImage.LargeImageList.Draw(g, 0, 0, f.lstImage.LargeImageList.Images.IndexOfKey(item.ImageKey))
+            Next
+        End Using
+    End Sub
+
     Private Shared Function PageWidths(pdf As Byte()) As Integer()
         Dim file = Path.GetTempFileName()
         IO.File.WriteAllBytes(file, pdf)
@@ -64,8 +82,7 @@ Public Class DocumentTests
                        f.chkProcess.Checked = True
                        Assert.Equal(3, f.dgvDocument.RowCount)
                        Dim open = f.dgvDocument.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(4).Value).Trim() = "미결").Index
-                       SelectRow(f, open)
-                       f.dgvDocument.Rows(open).Cells(1).Value = True
+                       ClickCell(f.dgvDocument, 1, open)
                        Assert.Equal({"완결 처리되었습니다."}, Ui.Messages)
                    End Using
                End Sub)
@@ -95,6 +112,7 @@ Public Class DocumentTests
                        f.lstImage.InsertionMark.AppearsAfterItem = True
                        Dim drop As New DragEventArgs(New DataObject(f.lstImage.Items(0)), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)
                        GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.lstImage, {drop})
+                       DrawThumbnails(f)
 
                        f.txtDocName.Text = "접종동의서"
                        Click(f.picSave)
@@ -105,6 +123,22 @@ Public Class DocumentTests
                End Sub)
         Assert.Equal({80, 30, 400}, StoredWidths())
         Assert.Equal("접종동의서", Trim(Db.Scalar("select docName from tblDocument")))
+    End Sub
+
+    <Fact>
+    Public Sub ChosenScanSourceIsKeptForTheNextStart()
+        ' Settings are read once a process, from the config of the exe that runs: each start is a new
+        ' process of this exe, whose config is the program's.
+        Dim exe = GetType(SettingsProbe).Assembly.Location
+        Dim start = Function(arguments As String)
+                        Dim info As New ProcessStartInfo("mono", $"""{exe}"" {arguments}") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+                        Using p = Process.Start(info)
+                            Return p.StandardOutput.ReadToEnd()
+                        End Using
+                    End Function
+        Dim chosen = source & Date.Now.Ticks
+        start($"""{chosen}""")
+        Assert.Equal(chosen, start(""))
     End Sub
 
     <Fact>
@@ -150,6 +184,29 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
+    Public Sub OpeningAStoredDocumentShowsThumbnailsOfItsPages()
+        Dim pdf = Path.GetTempFileName()
+        Using doc As New iTextSharp.text.Document(), writer = iTextSharp.text.pdf.PdfWriter.GetInstance(doc, New FileStream(pdf, FileMode.Create))
+            doc.Open()
+            For Each page In {"page2.jpg", "page3.jpg"}
+                doc.Add(iTextSharp.text.Image.GetInstance(File.ReadAllBytes(Path.Combine(source, page))))
+                doc.NewPage()
+            Next
+        End Using
+        Db.Table("insert into tblDocument(docDate, docPart, docName, docPdf, docProcess) values (@p0, '원무과', '두쪽', @p1, 'False')", Date.Today, File.ReadAllBytes(pdf))
+        Ui.Run(Sub()
+                   Using f As New frmDocument
+                       f.Show()
+                       SelectRow(f, 0)
+                       Click(f.picOpen)
+                       Assert.Equal(2, f.lstImage.Items.Count)
+                       DrawThumbnails(f)
+                       f.lstImage.Refresh()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub DeleteRemovesTheDocumentOnlyAfterYes()
         AddDocument("삭제대상", False)
         Ui.Run(Sub()
@@ -172,3 +229,26 @@ Public Class DocumentTests
         Assert.Equal(0, Db.Table("select * from tblDocument").Rows.Count)
     End Sub
 End Class
+
+''' <summary>
+''' This exe started as a program: chooses the scan source given, through frmDocument's picSetting,
+''' then prints the scan source in force.
+''' </summary>
+Public Module SettingsProbe
+    Public Sub Main(args As String())
+        If args.Length > 0 Then
+            Ui.Run(Sub()
+                       Using f As New frmDocument
+                           f.Show()
+                           Ui.Responder = Sub(dialog)
+                                              Dim chooser = CType(dialog.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), FolderBrowserDialog)
+                                              chooser.SelectedPath = args(0)
+                                              dialog.DialogResult = DialogResult.OK
+                                          End Sub
+                           GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.picSetting, {EventArgs.Empty})
+                       End Using
+                   End Sub)
+        End If
+        Console.Write(ZalreTec.My.MySettings.Default.scan)
+    End Sub
+End Module

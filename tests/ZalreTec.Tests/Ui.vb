@@ -8,7 +8,7 @@ Imports System.Threading
 ''' a message box is recorded in Messages and answered with Answer (its first button when empty);
 ''' any other dialog goes to Responder, or is recorded in Dialogs and closed with OK. A dialog is
 ''' answered once it has stayed open for a tick, so that one which closes itself is left alone. An
-''' exception that the program leaves unhandled fails the test.
+''' exception that the program leaves unhandled fails the test; endless message boxes end the run.
 ''' </summary>
 Public Module Ui
     Public ReadOnly Messages As New List(Of String)
@@ -112,6 +112,11 @@ Public Module Ui
             seen.Add(f)
             If f.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                If Messages.Count > 20 Then
+                    ' Boxes that keep coming never return to the test: end the run, failed.
+                    Console.Error.WriteLine("Endless message boxes: " & String.Join(" | ", Messages.Distinct()))
+                    Environment.Exit(1)
+                End If
                 Dim buttons = f.Controls.OfType(Of Button).ToList()
                 Dim choice = buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = Answer)
                 If choice Is Nothing Then choice = buttons.First()
