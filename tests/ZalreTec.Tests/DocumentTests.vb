@@ -33,6 +33,16 @@ Public Class DocumentTests
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Chooses the scan source in picSetting's folder dialog, the scanner stand-in's.</summary>
+    Friend Shared Sub ChooseScanSource(f As frmDocument, path As String)
+        Ui.Responder = Sub(dialog)
+                           Dim chooser = CType(dialog.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), FolderBrowserDialog)
+                           chooser.SelectedPath = path
+                           dialog.DialogResult = DialogResult.OK
+                       End Sub
+        Click(f.picSetting)
+    End Sub
+
     Private Shared Sub SelectRow(f As frmDocument, index As Integer)
         f.dgvDocument.CurrentCell = f.dgvDocument.Rows(index).Cells(2)
         f.dgvDocument.Rows(index).Selected = True
@@ -96,12 +106,7 @@ Public Class DocumentTests
                        f.Show()
                        ' The source is chosen in the scanner stand-in's folder dialog and kept in the settings.
                        ZalreTec.My.MySettings.Default.scan = ""
-                       Ui.Responder = Sub(dialog)
-                                          Dim chooser = CType(dialog.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), FolderBrowserDialog)
-                                          chooser.SelectedPath = source
-                                          dialog.DialogResult = DialogResult.OK
-                                      End Sub
-                       Click(f.picSetting)
+                       ChooseScanSource(f, source)
                        Assert.Equal(source, ZalreTec.My.MySettings.Default.scan)
                        Click(f.picScan)
                        Assert.Equal(3, f.lstImage.Items.Count)
@@ -130,12 +135,7 @@ Public Class DocumentTests
         ' Settings are read once a process, from the config of the exe that runs: each start is a new
         ' process of this exe, whose config is the program's.
         Dim exe = GetType(SettingsProbe).Assembly.Location
-        Dim start = Function(arguments As String)
-                        Dim info As New ProcessStartInfo("mono", $"""{exe}"" {arguments}") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-                        Using p = Process.Start(info)
-                            Return p.StandardOutput.ReadToEnd()
-                        End Using
-                    End Function
+        Dim start = Function(arguments As String) Output("mono", $"""{exe}"" {arguments}")
         Dim chosen = source & Date.Now.Ticks
         start($"""{chosen}""")
         Assert.Equal(chosen, start(""))
@@ -240,12 +240,7 @@ Public Module SettingsProbe
             Ui.Run(Sub()
                        Using f As New frmDocument
                            f.Show()
-                           Ui.Responder = Sub(dialog)
-                                              Dim chooser = CType(dialog.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), FolderBrowserDialog)
-                                              chooser.SelectedPath = args(0)
-                                              dialog.DialogResult = DialogResult.OK
-                                          End Sub
-                           GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.picSetting, {EventArgs.Empty})
+                           DocumentTests.ChooseScanSource(f, args(0))
                        End Using
                    End Sub)
         End If

@@ -76,7 +76,8 @@ Public Module Ui
         Return Nothing
     End Function
 
-    Private Function Output(command As String, arguments As String) As String
+    ''' <summary>Runs a command and returns what it writes to standard output.</summary>
+    Public Function Output(command As String, arguments As String) As String
         Dim info As New ProcessStartInfo(command, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Using p = Process.Start(info)
             Dim text = p.StandardOutput.ReadToEnd()
