@@ -9,6 +9,7 @@ Public Class EditPdflib
 
         reader = New PdfReader(sourcePdf)
         cnt = reader.NumberOfPages
+        reader.Close()
 
         Return cnt
     End Function

@@ -138,8 +138,8 @@ Public Class FtpEx
 
     ''' <summary>
     ''' Logs in by expecting replies 220, 331 and 230 in turn. Any other code, or a reply shorter
-    ''' than three characters, yields False. If this instance is already marked connected, it
-    ''' returns False without reconnecting.
+    ''' than three characters, yields False and closes the connection again. If this instance is
+    ''' already marked connected, it returns False without reconnecting.
     ''' </summary>
     Public Function OpenConnection() As Boolean
         If m_bConnected Then
@@ -180,18 +180,20 @@ Public Class FtpEx
             m_bConnected = True
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If Not m_bConnected AndAlso m_tcpCmd IsNot Nothing Then m_tcpCmd.Close()
         End Try
 
         Return m_bConnected
     End Function
 
     ''' <summary>
-    ''' Commands are encoded as ASCII but replies are decoded as code page 949, so non-ASCII
-    ''' characters in a path or file name are sent as '?'.
+    ''' Commands are encoded as code page 949, as replies are decoded, so a path or file name taken
+    ''' from a listing is sent as it was listed.
     ''' </summary>
     Public Sub SendCommand(ByVal strCmd As String)
         Try
-            m_Buffer = System.Text.Encoding.ASCII.GetBytes(strCmd + vbCrLf)
+            m_Buffer = m_encKorean.GetBytes(strCmd + vbCrLf)
 
             m_cmdStream.Write(m_Buffer, 0, m_Buffer.Length)
 
@@ -201,8 +203,9 @@ Public Class FtpEx
     End Sub
 
     ''' <summary>
-    ''' Reads until no bytes are waiting, so a reply that arrives in two bursts can be split across
-    ''' calls. Every reply is also appended to m_strResponse for the life of the object.
+    ''' Reads until the reply's last line ("ddd text") has come, so a reply that arrives in several
+    ''' bursts or spans several lines is read whole. Every reply is also appended to m_strResponse
+    ''' for the life of the object.
     ''' </summary>
     Private Function RecvCommand() As String
         Dim strResponse, buffer As String
@@ -215,7 +218,7 @@ Public Class FtpEx
 
             buffer = m_encKorean.GetString(m_Buffer, 0, nBytes)
             strResponse += buffer
-        Loop While m_cmdStream.DataAvailable
+        Loop Until nBytes = 0 OrElse Text.RegularExpressions.Regex.IsMatch(strResponse, "(^|\n)\d{3} [^\n]*\n$")
 
         m_strResponse += strResponse
         Return strResponse
@@ -247,6 +250,8 @@ Public Class FtpEx
                 c = RecvCommand()
 
                 list = GetData(nPort)
+                ' The completion reply follows the listing, unless it came with the preliminary one.
+                If c.TrimEnd().Split(vbLf).Last().StartsWith("1") Then c = RecvCommand()
                 strList = m_encKorean.GetString(list.ToArray, 0, list.Length)
 
                 If strDir = ".." Then
@@ -367,7 +372,7 @@ Public Class FtpEx
         Dim LastYear As String = strDate.Substring(8, 4) 'Year
         Dim LastTime As String
         If InStr(1, LastYear, ":") > 0 Then 'time
-            LastTime = LastYear
+            LastTime = strDate.Substring(7, 5)
         Else
             LastTime = "00:00"
         End If
@@ -386,6 +391,8 @@ Public Class FtpEx
             Case "nov" : MonthNumber = 11
             Case "dec" : MonthNumber = 12
         End Select
+        ' A time stands for a date of the last half year: this year's, or last year's for a later month.
+        If InStr(1, LastYear, ":") > 0 Then LastYear = Year(Today) - If(MonthNumber > Month(Today), 1, 0)
         Dim FinalString As String
         ' If the first conversion throws, the same date is rebuilt with year 2020. Both
         ' conversions use the current culture.
@@ -399,9 +406,9 @@ Public Class FtpEx
     End Function
 
     ''' <summary>
-    ''' nWillRecv is the expected byte count. A value of 0 means read until no bytes are waiting,
-    ''' and a negative value returns Nothing without reading. The result is Nothing on any
-    ''' exception, and the data connection is closed only on success.
+    ''' nWillRecv is the expected byte count; reading also ends when the server closes the data
+    ''' connection, which is where a value of 0 ends. A negative value returns Nothing without
+    ''' reading. The result is Nothing on any exception, and the data connection is closed either way.
     ''' </summary>
     Private Function GetData(ByVal nPort As Integer, Optional ByVal nWillRecv As Long = 0) As MemoryStream
         Dim fileData As MemoryStream = New MemoryStream
@@ -416,7 +423,7 @@ Public Class FtpEx
                 nTotal = nBytes
 
                 If nWillRecv = 0 Then
-                    Do While m_dataStream.DataAvailable
+                    Do While nBytes > 0
                         ReDim m_Buffer(m_tcpData.ReceiveBufferSize)
                         nBytes = m_dataStream.Read(m_Buffer, 0, m_tcpData.ReceiveBufferSize)
                         fileData.Write(m_Buffer, 0, nBytes)
@@ -425,7 +432,7 @@ Public Class FtpEx
                         Application.DoEvents()
                     Loop
                 Else
-                    Do While nTotal < nWillRecv
+                    Do While nTotal < nWillRecv AndAlso nBytes > 0
                         ReDim m_Buffer(m_tcpData.ReceiveBufferSize)
                         nBytes = m_dataStream.Read(m_Buffer, 0, m_tcpData.ReceiveBufferSize)
                         fileData.Write(m_Buffer, 0, nBytes)
@@ -437,6 +444,7 @@ Public Class FtpEx
                 m_tcpData.Close()
             Catch ex As Exception
                 MsgBox(ex.Message)
+                m_tcpData.Close()
             End Try
         End If
     End Function
@@ -520,7 +528,7 @@ Public Class FtpEx
     ''' <summary>
     ''' TransferType 0 selects ASCII and any other value selects binary. The TYPE reply is read
     ''' before PASV so the PASV parse does not see it. strDest is created or overwritten. The same
-    ''' stream is returned, or Nothing if not connected or on error.
+    ''' stream is returned, or Nothing if not connected, if the server refuses the file or on error.
     ''' </summary>
     Public Function GetFile(ByVal strFile As String, ByVal strDest As String, ByVal lSize As Long) As MemoryStream
         Dim strCmd, strRecv As String
@@ -541,17 +549,24 @@ Public Class FtpEx
 
                 ' 명령어 실행
                 SendCommand("RETR " & strFile)
+                ' The data follow a preliminary reply (150); a refusal, such as 550 for a missing
+                ' file, sends none.
+                strRecv = RecvCommand()
+                If Not strRecv.StartsWith("1") Then
+                    m_tcpData.Close()
+                    Return Nothing
+                End If
                 fileData = GetData(nPort, lSize)
 
                 Dim data As Byte() = fileData.ToArray
-                Dim x As FileStream = System.IO.File.Create(strDest)
-                x.Write(data, 0, data.Length)
-                x.Close()
+                Using x As FileStream = System.IO.File.Create(strDest)
+                    x.Write(data, 0, data.Length)
+                End Using
 
                 GetFile = fileData
 
                 '전송 완료 확인
-                strRecv = RecvCommand()
+                If strRecv.TrimEnd().Split(vbLf).Last().StartsWith("1") Then strRecv = RecvCommand()
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
@@ -559,11 +574,13 @@ Public Class FtpEx
     End Function
 
     ''' <summary>
-    ''' Only sends QUIT. The reply is not read and the connected flag stays set, so OpenConnection
-    ''' on this instance keeps refusing.
+    ''' Sends QUIT and closes the control connection, so OpenConnection can connect this instance
+    ''' again.
     ''' </summary>
     Public Sub Close()
         SendCommand("QUIT")
+        If m_tcpCmd IsNot Nothing Then m_tcpCmd.Close()
+        m_bConnected = False
     End Sub
 End Class
 

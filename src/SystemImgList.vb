@@ -11,6 +11,8 @@ Public Class SystemImgList
                         ByVal cbFileInfo As Integer, _
                         ByVal uFlags As Integer) As Integer
 
+    Public Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Integer
+
     Public Structure SHFILEINFO
         Public Const NAMESIZE = 80
         Public hIcon As IntPtr            ' : icon 
@@ -38,8 +40,8 @@ Public Class SystemImgList
 
     ''' <summary>
     ''' SHGFI_LARGEICON is 0, so leaving out SHGFI_SMALLICON gives the large icon. Without
-    ''' SHGFI_USEFILEATTRIBUTES the shell reads strPath itself. The return value of SHGetFileInfo is
-    ''' not checked.
+    ''' SHGFI_USEFILEATTRIBUTES the shell reads strPath itself. A path the shell cannot read gives
+    ''' Nothing. The shell's icon handle is the caller's to destroy, so a copy of it is returned.
     ''' </summary>
     Public Function GetIcon(ByVal strPath As String, ByVal bSmall As Boolean, ByVal bOpen As Boolean) As Icon
         Dim udtFI As SHFILEINFO
@@ -58,8 +60,9 @@ Public Class SystemImgList
             uFlags = uFlags Or SHGFI_OPENICON
         End If
 
-        SHGetFileInfo(strPath, 0, udtFI, lSize, uFlags)
-        GetIcon = Icon.FromHandle(udtFI.hIcon)
+        If SHGetFileInfo(strPath, 0, udtFI, lSize, uFlags) = 0 OrElse udtFI.hIcon = IntPtr.Zero Then Return Nothing
+        GetIcon = CType(Icon.FromHandle(udtFI.hIcon).Clone(), Icon)
+        DestroyIcon(udtFI.hIcon)
     End Function
 
 

@@ -185,8 +185,9 @@ Public Class frmDocument
         For Each imagePath As String In img
             Dim b As New Bitmap(imagePath)
             ' The ImageList key and the item's ImageKey must be the same ImageNum string, or
-            ' the thumbnail does not show.
-            pdfList.Images.Add(ImageNum.ToString, System.Drawing.Image.FromFile(imagePath))
+            ' the thumbnail does not show. The list keeps a copy, so that the file is not held.
+            pdfList.Images.Add(ImageNum.ToString, New Bitmap(b))
+            b.Dispose()
             Dim item As New ListViewItem
             item.ImageKey = ImageNum.ToString
             ' SubItems(1) holds the file path; CreateChart and the preview both read the image
@@ -285,13 +286,14 @@ Public Class frmDocument
                 pdfDocument.Show()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
         ElseIf check = DialogResult.Cancel Then
             MessageBox.Show("PDF파일 만들기가 취소되었습니다.")
+            Exit Sub
         End If
 
-        ' Nothing is stored unless the viewer holds a file, either from this save or from an
-        ' earlier open.
+        ' Nothing is stored unless the viewer holds the file of this save.
         If pdfDocument.src = Nothing Then
             MsgBox("저장할 자료가 없습니다.")
             Exit Sub
@@ -325,7 +327,7 @@ Public Class frmDocument
             ' Saving always resets the document to not completed, including on update.
             cmd.Parameters.Add("@docProcess", SqlDbType.Bit).Value = False
             cmd.Parameters.AddWithValue("@docNum", lblNum.Text)
-            InsertUpdateData(cmd)
+            If Not InsertUpdateData(cmd) Then Exit Sub
             MsgBox("업데이트 되었습니다.")
         Else
             Dim sql As String = "insert into tblDocument(docDate, docPart, docName, docPdf, docProcess) values " &
@@ -336,7 +338,7 @@ Public Class frmDocument
             cmd1.Parameters.Add("@docName", SqlDbType.NChar).Value = txtDocName.Text
             cmd1.Parameters.Add("@docPdf", SqlDbType.Binary).Value = Fs.ReadFs(UpFile)
             cmd1.Parameters.Add("@docProcess", SqlDbType.Bit).Value = False
-            InsertUpdateData(cmd1)
+            If Not InsertUpdateData(cmd1) Then Exit Sub
             MsgBox("저장 되었습니다.")
         End If
 
@@ -389,22 +391,26 @@ Public Class frmDocument
         iStart = 0
         iEnd = lstImage.Items.Count
         doc.Open()
-        While iStart < iEnd
-            Dim jpg = iTextSharp.text.Image.GetInstance(File.ReadAllBytes(lstImage.Items(iStart).SubItems(1).Text))
-            jpg.ScaleToFit(750.0F, 750.0F)
-            doc.Add(jpg)
-            doc.NewPage()
-            iStart = iStart + 1
-        End While
-        ' The document is closed before the writer so the PDF is finished before the stream is
-        ' released.
-        doc.Close()
-        writer.Close()
+        Try
+            While iStart < iEnd
+                Dim jpg = iTextSharp.text.Image.GetInstance(File.ReadAllBytes(lstImage.Items(iStart).SubItems(1).Text))
+                jpg.ScaleToFit(750.0F, 750.0F)
+                doc.Add(jpg)
+                doc.NewPage()
+                iStart = iStart + 1
+            End While
+            ' The document is closed before the writer so the PDF is finished before the stream is
+            ' released.
+            doc.Close()
+            writer.Close()
+        Finally
+            pdfFile.Close()
+        End Try
     End Sub
 
     ''' <summary>
-    ''' Returns False instead of throwing when the command fails; the connection is closed in
-    ''' every case.
+    ''' Shows the error and returns False instead of throwing when the command fails; the
+    ''' connection is closed in every case.
     ''' </summary>
     Public Function InsertUpdateData(cmd As SqlCommand) As Boolean
         Dim conn As New SqlConnection(GetConnectionString)
@@ -415,6 +421,7 @@ Public Class frmDocument
             cmd.ExecuteNonQuery()
             Return True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "오류")
             Return False
         Finally
             conn.Close()
@@ -592,13 +599,14 @@ Public Class frmDocument
         If check = DialogResult.No Then
             MessageBox.Show("문서 삭제가 취소되었습니다.")
         ElseIf check = DialogResult.Yes Then
-            MessageBox.Show(txtDocName.Text & " 가 삭제되었습니다.")
             Dim docNum As Object = dgvDocument.SelectedRows(0).Cells(0).Value
             Dim sql As Object = "Delete from tblDocument where docNum = @docNum"
             Dim cmd As New SqlCommand(sql)
             cmd.Parameters.AddWithValue("@docNum", If(docNum, DBNull.Value))
-            InsertUpdateData(cmd)
-            IniForm1()
+            If InsertUpdateData(cmd) Then
+                MessageBox.Show(txtDocName.Text & " 가 삭제되었습니다.")
+                IniForm1()
+            End If
         End If
         If chkProcess.Checked Then
             PresentListAll()
@@ -763,9 +771,9 @@ Public Class frmDocument
         ' Fails silently when the selection becomes empty, because SelectedIndexChanged also
         ' fires on deselection.
         Try
-            ' The image is read through a stream that is closed right away.
-            Using str As Stream = File.OpenRead(lstImage.SelectedItems(0).SubItems(1).Text)
-                picSelectedImage.Image = System.Drawing.Image.FromStream(str)
+            ' A copy of the image is shown, so that its stream can be closed right away.
+            Using str As Stream = File.OpenRead(lstImage.SelectedItems(0).SubItems(1).Text), img As System.Drawing.Image = System.Drawing.Image.FromStream(str)
+                picSelectedImage.Image = New Bitmap(img)
             End Using
         Catch
         End Try

@@ -78,6 +78,8 @@ Public Class frmStat
         ' Replaces the alternating colour set in dgvStatDesign on every search.
         dgvStat.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
 
+        ' A new search starts again at the block of pages 1 to 5.
+        ToolStripButton1.PerformClick()
         Call PageMod()
 
     End Sub
@@ -120,7 +122,7 @@ Public Class frmStat
                 ' cmbCompany.Text, so typed text counts as well as a picked item.
                 cmbCompany.Items.Clear()
                 While (reader.Read())
-                    cmbCompany.Items.Add(reader(0))
+                    If Not cmbCompany.Items.Contains(reader(0)) Then cmbCompany.Items.Add(reader(0))
                 End While
             Finally
                 ' Always call Close when done reading.
@@ -265,8 +267,9 @@ Public Class frmStat
 
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         Dim iLastPage As Integer
-        ' Rounds iRowCount / 20 up to a page count: 40 rows give 2 pages, 45 rows give 3.
-        If iRowCount Mod 20 = 0 Then
+        ' Rounds iRowCount / 20 up to a page count: 40 rows give 2 pages, 45 rows give 3, and no
+        ' rows give the one empty page.
+        If iRowCount Mod 20 = 0 AndAlso iRowCount > 0 Then
             iLastPage = iRowCount \ 20
         Else
             iLastPage = iRowCount \ 20 + 1

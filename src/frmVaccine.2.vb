@@ -85,6 +85,8 @@ Partial Public Class frmVaccine
                         command.CommandText = "insert into tblVacAlarm(vacType, vacStockAlarm, vacEffectiveAlarm) values (@vacType, @vacStockAlarm, @vacEffectiveAlarm)"
                         command.ExecuteNonQuery()
                         transaction.Commit()
+                        ' Now present for the later vaccines of the same type.
+                        dt2.Rows.Add(dt.Rows(i).Item(0))
                     Catch ex As Exception
                         MsgBox(ex.Message, MsgBoxStyle.Critical, "오류")
                         Try
@@ -187,7 +189,7 @@ Partial Public Class frmVaccine
             Try
                 cbInCompany.Items.Clear()
                 While reader.Read
-                    cbInCompany.Items.Add(reader(0))
+                    If Not cbInCompany.Items.Contains(reader(0)) Then cbInCompany.Items.Add(reader(0))
                 End While
             Finally
                 reader.Close()
@@ -231,8 +233,8 @@ Partial Public Class frmVaccine
             ' SqlDbType.Date keeps only the calendar day of dtpUse.Value.
             command.Parameters.Add("@useDate", SqlDbType.Date).Value = dtpUse.Value
             ' Both halves are joined with no separator, e.g. "900101" and "1234567" give
-            ' "9001011234567", to look up the chart number.
-            command.Parameters.Add("@useChtNum", SqlDbType.Char).Value = FindChtNum(Trim(txtOutPersonNum.Text) & Trim(txtOutPersonNum2.Text))
+            ' "9001011234567", to look up the chart number; a person with no chart gets NULL.
+            command.Parameters.Add("@useChtNum", SqlDbType.Char).Value = If(CObj(FindChtNum(Trim(txtOutPersonNum.Text) & Trim(txtOutPersonNum2.Text))), DBNull.Value)
             command.Parameters.Add("@userName", SqlDbType.NChar).Value = Trim(txtOutName.Text)
             ' Only the front part, the label text and the first character of the back part are
             ' stored; the remaining digits of the back part are not kept in v_VacUse.
@@ -337,12 +339,9 @@ Partial Public Class frmVaccine
             command.Parameters.Add("@supplyName", SqlDbType.NChar).Value = cbInVacName.Text
             command.Parameters.Add("@vacLot", SqlDbType.NChar).Value = txtInLot.Text
             command.Parameters.Add("@supplyEffective", SqlDbType.Date).Value = dtpEffective.Value
-            ' CDec runs before the Try, so an empty or non-numeric price throws out of this method
-            ' instead of showing the error box; leaving the Using block disposes the connection
-            ' and the uncommitted transaction ends with it.
-            command.Parameters.Add("@supplyPrice", SqlDbType.Decimal).Value = CDec(txtInPrice.Text)
-            ' The text is converted to Int only when the command executes, inside the Try, so a
-            ' bad count reaches the error box and the rollback.
+            ' The price and count texts are converted only when the command executes, inside the Try,
+            ' so a bad price or count reaches the error box and the rollback.
+            command.Parameters.Add("@supplyPrice", SqlDbType.Decimal).Value = txtInPrice.Text
             command.Parameters.Add("@supplyWarehousing", SqlDbType.Int).Value = txtInCount.Text
             command.Parameters.Add("@supplyEtc", SqlDbType.NChar).Value = txtEtc.Text
             command.Parameters.Add("@useType", SqlDbType.Bit).Value = False

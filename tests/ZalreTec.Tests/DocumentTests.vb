@@ -207,6 +207,31 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
+    Public Sub ACancelledOrFailedSaveStoresNothingAndKeepsThePages()
+        AddDocument("문서", False)
+        Ui.Run(Sub()
+                   Using f As New frmDocument
+                       f.Show()
+                       SelectRow(f, 0)
+                       GetType(frmDocument).GetMethod("dgvDocument_CellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.dgvDocument, New DataGridViewCellEventArgs(2, 0)})
+                       Ui.Answer = "Cancel"
+                       Click(f.picSave)
+                       Assert.Equal("PDF파일 만들기가 취소되었습니다.", Ui.Messages.Single(Function(m) Not m.StartsWith("문서제목")))
+
+                       Ui.Answer = ""
+                       Click(f.picScan)
+                       ' Longer than the 50 characters that the database keeps.
+                       f.cbPart.Text = New String("가"c, 51)
+                       Click(f.picSave)
+                       Assert.DoesNotContain("업데이트 되었습니다.", Ui.Messages)
+                       Assert.Equal(3, f.lstImage.Items.Count)
+                       Assert.True(File.Exists(f.lstImage.Items(0).SubItems(1).Text))
+                   End Using
+               End Sub)
+        Assert.Equal({"원무과", CObj(New Byte() {1})}, Db.Table("select docPart, docPdf from tblDocument").Rows(0).ItemArray)
+    End Sub
+
+    <Fact>
     Public Sub DeleteRemovesTheDocumentOnlyAfterYes()
         AddDocument("삭제대상", False)
         Ui.Run(Sub()

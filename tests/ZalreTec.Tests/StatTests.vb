@@ -80,4 +80,26 @@ Public Class StatTests
                    End Using
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub NewSearchStartsAtPageOneAndTheLastPageOfNoRowsIsEmpty()
+        AddSupplies()
+        Ui.Run(Sub()
+                   Using f As New frmStat
+                       f.Show()
+                       Search(f, "녹십자")
+                       f.ToolStripButton3.PerformClick()
+                       Assert.Equal({"1", "2", "3", "4", "5"}, Search(f, "녹십자"))
+                       Assert.True(f.ToolStripLabel3.Enabled)
+                       Assert.Equal(Color.Crimson, f.ToolStripLabel1.ForeColor)
+                       Assert.Equal("L129", FirstLot(f))
+
+                       f.dtpstat1.Value = Date.Today.AddDays(1)
+                       f.btnInsert.PerformClick()
+                       f.ToolStripButton4.PerformClick()
+                       Assert.Equal({"1", "", "", "", ""}, Labels(f))
+                       Assert.Equal(0, f.dgvStat.RowCount)
+                   End Using
+               End Sub)
+    End Sub
 End Class

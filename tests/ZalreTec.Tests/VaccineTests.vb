@@ -6,13 +6,14 @@ Public Class VaccineTests
     Public Sub LoadFillsTheGridsAndAddsAlarmRowsOfTheTypesInStock()
         Db.Reset()
         Db.AddSupply("Td", "티디퓨어", "TD1", 3, NextYear)
+        Db.AddSupply("Td", "티디퓨어", "TD2", 1, NextYear)
         Db.AddSupply("MMR", "프리오릭스", "MMR1", 2, NextYear)
         Db.Table("insert into tblVacAlarm(vacType, vacStockAlarm, vacEffectiveAlarm) values ('MMR', 5, 0)")
         Ui.Run(Sub()
                    Using f As New frmVaccine
                        f.Show()
-                       Assert.Equal(2, f.dgvStock.RowCount)
-                       Assert.Equal(2, f.dgvIn.RowCount)
+                       Assert.Equal(3, f.dgvStock.RowCount)
+                       Assert.Equal(3, f.dgvIn.RowCount)
                        ' Headers stay when the hidden tab pages are first shown.
                        f.tbcRight.SelectedTab = f.tp3Right
                        f.tbcRight.SelectedTab = f.tp2Right
@@ -76,7 +77,7 @@ Public Class VaccineTests
     End Sub
 
     <Fact>
-    Public Sub NothingIsRecordedForAnUnknownPersonOrAnEmptyField()
+    Public Sub AnUnknownPersonIsRecordedWithoutChartNumberAndAnEmptyFieldRecordsNothing()
         Db.Reset()
         Db.AddSupply("MMR", "프리오릭스", "MMR1", 5, NextYear)
         Ui.Run(Sub()
@@ -84,15 +85,34 @@ Public Class VaccineTests
                        f.Show()
                        FillVaccination(f, "김없음", "010101", "3000000")
                        f.btnInsert.PerformClick()
-                       Assert.Contains("'@useChtNum', which was not supplied", Ui.Messages.Single())
+                       Assert.Equal({"입력되었습니다."}, Ui.Messages)
 
                        FillVaccination(f, "김하나", "", "1234567")
                        f.btnInsert.PerformClick()
                        Assert.Single(Ui.Messages)
                    End Using
                End Sub)
-        Assert.Equal(0, Db.Table("select * from v_VacUse").Rows.Count)
-        Assert.Equal(5, Db.Stock("프리오릭스", "MMR1"))
+        Dim row = Db.Table("select useChtNum, userName from v_VacUse").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({DBNull.Value, "김없음"}, row.ItemArray)
+        Assert.Equal(4, Db.Stock("프리오릭스", "MMR1"))
+    End Sub
+
+    <Fact>
+    Public Sub SupplyWithoutPriceShowsTheErrorAndStoresNothing()
+        Db.Reset()
+        Ui.Run(Sub()
+                   Using f As New frmVaccine
+                       f.Show()
+                       f.tbcLeft.SelectedTab = f.tp2Left
+                       f.cbInVacType.SelectedItem = "Td"
+                       f.cbInVacName.Text = "티디퓨어"
+                       f.txtInLot.Text = "TD1"
+                       f.txtInCount.Text = "7"
+                       f.btnInIns.PerformClick()
+                       Assert.Contains("Decimal", Ui.Messages.Single())
+                   End Using
+               End Sub)
+        Assert.Equal(0, Db.Table("select * from v_SupplyItem").Rows.Count)
     End Sub
 
     <Fact>
