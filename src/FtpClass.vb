@@ -362,13 +362,12 @@ Public Class FtpEx
     End Function
 
     ''' <summary>
-    ''' Takes 12 characters, either "mon dd hh:mm" or "mon dd  yyyy". DayOfMonth receives the month
-    ''' abbreviation and monthly receives the day.
+    ''' Takes 12 characters, either "mon dd hh:mm" or "mon dd  yyyy".
     ''' </summary>
     Private Function GetDate(ByVal strDate As String) As Date
         strDate = LCase(strDate)
-        Dim DayOfMonth As String = strDate.Substring(0, 3) 'Month
-        Dim monthly As String = strDate.Substring(4, 2) 'Day of month
+        Dim MonthAbbreviation As String = strDate.Substring(0, 3) 'Month
+        Dim DayOfMonth As String = strDate.Substring(4, 2) 'Day of month
         Dim LastYear As String = strDate.Substring(8, 4) 'Year
         Dim LastTime As String
         If InStr(1, LastYear, ":") > 0 Then 'time
@@ -377,7 +376,7 @@ Public Class FtpEx
             LastTime = "00:00"
         End If
         Dim MonthNumber As Integer
-        Select Case DayOfMonth
+        Select Case MonthAbbreviation
             Case "jan" : MonthNumber = 1
             Case "feb" : MonthNumber = 2
             Case "mar" : MonthNumber = 3
@@ -397,9 +396,9 @@ Public Class FtpEx
         ' If the first conversion throws, the same date is rebuilt with year 2020. Both
         ' conversions use the current culture.
         Try
-            FinalString = CDate(LastYear & "-" & MonthNumber & "-" & monthly & " " & LastTime).ToString
+            FinalString = CDate(LastYear & "-" & MonthNumber & "-" & DayOfMonth & " " & LastTime).ToString
         Catch ex As Exception
-            FinalString = CDate("2020" & "-" & MonthNumber & "-" & monthly & " " & LastTime).ToString
+            FinalString = CDate("2020" & "-" & MonthNumber & "-" & DayOfMonth & " " & LastTime).ToString
         End Try
 
         Return CDate(FinalString)
@@ -531,13 +530,13 @@ Public Class FtpEx
     ''' stream is returned, or Nothing if not connected, if the server refuses the file or on error.
     ''' </summary>
     Public Function GetFile(ByVal strFile As String, ByVal strDest As String, ByVal lSize As Long) As MemoryStream
-        Dim strCmd, strRecv As String
+        Dim strRecv As String
         Dim fileData As MemoryStream = New MemoryStream
 
         If m_bConnected Then
             Try
                 ' 아스키 모드로 전송
-                If m_nTransferType = 0 Then
+                If m_nTransferType = TRANSFER_TYPE.TRANSFER_ASCII Then
                     SendCommand("TYPE A")
                 Else
                     ' 이진모드 전송
