@@ -71,17 +71,17 @@ Public Class frmDocument
         dgvDocument.Rows.Clear()
         dgvDocument.Columns.Clear()
 
-        Dim c As New DataGridViewCheckBoxColumn
-        Dim a As New DataGridViewTextBoxColumn
-        Dim b As New DataGridViewTextBoxColumn
-        Dim d As New DataGridViewTextBoxColumn
-        Dim e As New DataGridViewTextBoxColumn
+        Dim colProcess As New DataGridViewCheckBoxColumn
+        Dim colNum As New DataGridViewTextBoxColumn
+        Dim colDate As New DataGridViewTextBoxColumn
+        Dim colPart As New DataGridViewTextBoxColumn
+        Dim colName As New DataGridViewTextBoxColumn
 
-        dgvDocument.Columns.Add(a)
-        dgvDocument.Columns.Add(c)
-        dgvDocument.Columns.Add(b)
-        dgvDocument.Columns.Add(d)
-        dgvDocument.Columns.Add(e)
+        dgvDocument.Columns.Add(colNum)
+        dgvDocument.Columns.Add(colProcess)
+        dgvDocument.Columns.Add(colDate)
+        dgvDocument.Columns.Add(colPart)
+        dgvDocument.Columns.Add(colName)
 
         If dt.Rows.Count > 0 Then dgvDocument.Rows.Add(dt.Rows.Count)
 
@@ -110,17 +110,17 @@ Public Class frmDocument
         dgvDocument.Rows.Clear()
         dgvDocument.Columns.Clear()
 
-        Dim c As New DataGridViewCheckBoxColumn
-        Dim a As New DataGridViewTextBoxColumn
-        Dim b As New DataGridViewTextBoxColumn
-        Dim d As New DataGridViewTextBoxColumn
-        Dim e As New DataGridViewTextBoxColumn
+        Dim colProcess As New DataGridViewCheckBoxColumn
+        Dim colNum As New DataGridViewTextBoxColumn
+        Dim colDate As New DataGridViewTextBoxColumn
+        Dim colPart As New DataGridViewTextBoxColumn
+        Dim colName As New DataGridViewTextBoxColumn
 
-        dgvDocument.Columns.Add(a)
-        dgvDocument.Columns.Add(c)
-        dgvDocument.Columns.Add(b)
-        dgvDocument.Columns.Add(d)
-        dgvDocument.Columns.Add(e)
+        dgvDocument.Columns.Add(colNum)
+        dgvDocument.Columns.Add(colProcess)
+        dgvDocument.Columns.Add(colDate)
+        dgvDocument.Columns.Add(colPart)
+        dgvDocument.Columns.Add(colName)
 
         If dt.Rows.Count > 0 Then dgvDocument.Rows.Add(dt.Rows.Count)
 
@@ -300,17 +300,12 @@ Public Class frmDocument
         End If
 
         Dim UpFile As String = Path.Combine("C:\ScanDocument", txtDocName.Text & ".pdf")
-        Dim FileMi_type As String = String.Empty
-        FileMi_type = "application/pdf"
-
-        Dim Fs As New EditPdflib
+        Dim pdfLib As New EditPdflib
         Dim cdbCl As New CDB(GetConnectionString)
 
-        Dim fis As System.IO.FileStream = Nothing
-        Dim dt As New DataTable
         ' lblNum is filled by dgvDocument_SelectionChanged; when it is empty or matches no row
         ' the document is inserted as new.
-        dt = cdbCl.GetDataTable("select * from tblDocument where docNum = " & "'" & lblNum.Text & "'")
+        Dim dt As DataTable = cdbCl.GetDataTable("select * from tblDocument where docNum = " & "'" & lblNum.Text & "'")
         cdbCl.close()
         If dt.Rows.Count > 0 Then
             Dim sql As String = "Update tblDocument set docDate = @docDate, " &
@@ -323,7 +318,7 @@ Public Class frmDocument
             cmd.Parameters.Add("@docDate", SqlDbType.Date).Value = dtpDocument.Value
             cmd.Parameters.Add("@docPart", SqlDbType.NChar).Value = cbPart.Text
             cmd.Parameters.Add("@docName", SqlDbType.NChar).Value = txtDocName.Text
-            cmd.Parameters.Add("@docPdf", SqlDbType.Binary).Value = Fs.ReadFs(UpFile)
+            cmd.Parameters.Add("@docPdf", SqlDbType.Binary).Value = pdfLib.ReadFs(UpFile)
             ' Saving always resets the document to not completed, including on update.
             cmd.Parameters.Add("@docProcess", SqlDbType.Bit).Value = False
             cmd.Parameters.AddWithValue("@docNum", lblNum.Text)
@@ -336,7 +331,7 @@ Public Class frmDocument
             cmd1.Parameters.Add("@docDate", SqlDbType.Date).Value = dtpDocument.Value
             cmd1.Parameters.Add("@docPart", SqlDbType.NChar).Value = cbPart.Text
             cmd1.Parameters.Add("@docName", SqlDbType.NChar).Value = txtDocName.Text
-            cmd1.Parameters.Add("@docPdf", SqlDbType.Binary).Value = Fs.ReadFs(UpFile)
+            cmd1.Parameters.Add("@docPdf", SqlDbType.Binary).Value = pdfLib.ReadFs(UpFile)
             cmd1.Parameters.Add("@docProcess", SqlDbType.Bit).Value = False
             If Not InsertUpdateData(cmd1) Then Exit Sub
             MsgBox("저장 되었습니다.")
@@ -463,8 +458,7 @@ Public Class frmDocument
         Dim cdbCl As New CDB(GetConnectionString)
         Dim fis As FileStream = Nothing
         Try
-            Dim dt As New DataTable
-            dt = cdbCl.GetDataTable("select * from tblDocument where docNum = " & "'" & dgvDocument.SelectedRows(0).Cells(0).Value & "'")
+            Dim dt As DataTable = cdbCl.GetDataTable("select * from tblDocument where docNum = " & "'" & dgvDocument.SelectedRows(0).Cells(0).Value & "'")
             If dt.Rows.Count > 0 Then
                 Dim bytImg As Byte() = CType(dt.Rows(0).Item("docPdf"), Byte())
                 ''' 복사 저장 '''
@@ -488,8 +482,7 @@ Public Class frmDocument
     ''' </summary>
     Private Sub OpenImage()
         lstImage.Clear()
-        Dim images As List(Of System.Drawing.Image) = Nothing
-        images = PdfManipulation2.ExtractImages(Path.Combine("C:\ScanChart", "temp.pdf"))
+        Dim images As List(Of System.Drawing.Image) = PdfManipulation2.ExtractImages(Path.Combine("C:\ScanChart", "temp.pdf"))
         lstImage.LargeImageList = pdfList
         pdfList.ColorDepth = ColorDepth.Depth32Bit
         lstImage.LargeImageList.ImageSize = New Size(90, 128)
@@ -513,13 +506,13 @@ Public Class frmDocument
         Next
         ' Thumbnails are loaded from the saved JPEG files, whose paths also go into
         ' SubItems(1) for CreateChart.
-        For Each imageazz As String In images2
+        For Each imagePath As String In images2
             Dim item As New ListViewItem
-            Dim c As New Bitmap(imageazz)
+            Dim c As New Bitmap(imagePath)
             pdfList.Images.Add(ImageNum2.ToString, New Bitmap(c))
             c.Dispose()
             item.ImageKey = ImageNum2.ToString
-            item.SubItems.Add(imageazz)
+            item.SubItems.Add(imagePath)
             lstImage.Items.Add(item)
             ImageNum2 += 1
         Next
@@ -600,7 +593,7 @@ Public Class frmDocument
             MessageBox.Show("문서 삭제가 취소되었습니다.")
         ElseIf check = DialogResult.Yes Then
             Dim docNum As Object = dgvDocument.SelectedRows(0).Cells(0).Value
-            Dim sql As Object = "Delete from tblDocument where docNum = @docNum"
+            Dim sql As String = "Delete from tblDocument where docNum = @docNum"
             Dim cmd As New SqlCommand(sql)
             cmd.Parameters.AddWithValue("@docNum", If(docNum, DBNull.Value))
             If InsertUpdateData(cmd) Then
