@@ -16,7 +16,7 @@ Partial Public Class frmVaccine
     ''' the chosen company, and CheckAlarmVacType runs last so any error boxes it shows come after
     ''' the grids are filled.
     ''' </summary>
-    Private Sub frmMain_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVaccine_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         tbcLeft.SelectedTab = tp1Left
         tbcRight.SelectedTab = tp1Right
         dtpUse.Value = Date.Today
@@ -146,11 +146,11 @@ Partial Public Class frmVaccine
 
 #Region "Use TextBox - Out"
 
-    Private Sub useButtonState(a As Boolean, b As Boolean, c As Boolean, d As Boolean)
-        lblHidden.Visible = a
-        btnUpdate.Enabled = b
-        btnDel.Enabled = c
-        btnCancelSelect.Enabled = d
+    Private Sub useButtonState(hiddenVisible As Boolean, updateEnabled As Boolean, delEnabled As Boolean, cancelSelectEnabled As Boolean)
+        lblHidden.Visible = hiddenVisible
+        btnUpdate.Enabled = updateEnabled
+        btnDel.Enabled = delEnabled
+        btnCancelSelect.Enabled = cancelSelectEnabled
     End Sub
 
     Private Sub btnInsert_Click(sender As Object, e As EventArgs) Handles btnInsert.Click
@@ -315,10 +315,10 @@ Partial Public Class frmVaccine
         ViewTable3()
     End Sub
 
-    Private Sub inButtonState(a As Boolean, b As Boolean, c As Boolean)
-        btnInDel.Enabled = a
-        btnInIns.Enabled = b
-        btnInCancel.Enabled = c
+    Private Sub inButtonState(delEnabled As Boolean, insEnabled As Boolean, cancelEnabled As Boolean)
+        btnInDel.Enabled = delEnabled
+        btnInIns.Enabled = insEnabled
+        btnInCancel.Enabled = cancelEnabled
 
     End Sub
 
